@@ -189,9 +189,9 @@ Module PNCMacroMain
 
         LoadMonitors()
 
-        ' APLdir always ends with a backslash because file names are appended to it directly.
-        If Not My.Application.Info.DirectoryPath.EndsWith("\") Then
-            APLdir = My.Application.Info.DirectoryPath & "\"
+        ' APLdir always ends with a separator because file names are appended to it directly.
+        If Not My.Application.Info.DirectoryPath.EndsWith(IO.Path.DirectorySeparatorChar) Then
+            APLdir = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
         Else
             APLdir = My.Application.Info.DirectoryPath
         End If
@@ -560,7 +560,7 @@ Module PNCMacroMain
         Try
             ' Every value is stored as a string, so readers must convert it back, as RegistryGet
             ' does with Val.
-            regDir.SetValue(key, value, Microsoft.Win32.RegistryValueKind.String)
+            regDir.SetValue(key, CStr(value), Microsoft.Win32.RegistryValueKind.String)
         Catch ex As Exception
 
         End Try
@@ -638,11 +638,11 @@ Module PNCMacroMain
         ' Reading CommonAppDataPath creates the company\product\version folder if it does not
         ' exist.
         Path = Application.CommonAppDataPath
-        pos = Path.LastIndexOf("\")
+        pos = Path.LastIndexOf(IO.Path.DirectorySeparatorChar)
         Path = Path.Substring(0, pos)
-        pos = Path.LastIndexOf("\")
+        pos = Path.LastIndexOf(IO.Path.DirectorySeparatorChar)
         Path = Path.Substring(0, pos + 1)
-        Path = Path & "Point-N-Click\"
+        Path = Path & "Point-N-Click" & IO.Path.DirectorySeparatorChar
         Return Path
     End Function
 

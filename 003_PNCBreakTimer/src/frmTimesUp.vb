@@ -45,10 +45,10 @@ Friend Class frmTimesUp
         ' and the companion agree on it.
         UWM_PNC = RegisterWindowMessage("UWM_PointNClick")
 
-        ' APLdir always ends with a backslash so file names can be appended directly.
-        If My.Application.Info.DirectoryPath.EndsWith("\") Then
+        ' APLdir always ends with a separator so file names can be appended directly.
+        If My.Application.Info.DirectoryPath.EndsWith(IO.Path.DirectorySeparatorChar) Then
             APLdir = My.Application.Info.DirectoryPath
-        Else : APLdir = My.Application.Info.DirectoryPath & "\"
+        Else : APLdir = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
         End If
 
         ' A failed registry read is ignored, and the countdowns then use whatever KV_ values were

@@ -711,9 +711,9 @@ Partial Friend Class frmCnfgPointClick
         ' meHandle is kept because GoAway passes it as the sender of WM_COPYDATA.
         meHandle = Handle
         UWM_PNC = RegisterWindowMessage("UWM_PointNClick")
-        ' APLdir always ends with a backslash, so callers can append a file name directly.
-        If Not My.Application.Info.DirectoryPath.EndsWith("\") Then
-            APLdir = My.Application.Info.DirectoryPath & "\"
+        ' APLdir always ends with a separator, so callers can append a file name directly.
+        If Not My.Application.Info.DirectoryPath.EndsWith(IO.Path.DirectorySeparatorChar) Then
+            APLdir = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
         Else
             APLdir = My.Application.Info.DirectoryPath
         End If

@@ -29,6 +29,9 @@ Module mCnfgPNCcommon
     Public UWM_PNC As Integer        'Unique message to focus windows application to PointNClick. Used in SendMessage function
     Public Const SensitivityFlag As Short = 1
     Public Const VelocityFlag As Short = 2
+    ' The KV_BaselineFlags bits set by the sensitivity test and the AutoMouse delay test.
+    Public Const BASELINE_Sensitivity As Short = SensitivityFlag
+    Public Const BASELINE_AutoMouseDelay As Short = VelocityFlag
     Public CommLine As String
     Public Const RAMBHeight As Short = 50
     Public Const RAMBWidth As Short = 50
@@ -614,7 +617,7 @@ Module mCnfgPNCcommon
         Try
             ' Every value is stored as REG_SZ text, whatever its type, so readers must convert it
             ' back, for example with XBool. Write errors are ignored.
-            RKey.SetValue(key, value, RegistryValueKind.String)
+            RKey.SetValue(key, CStr(value), RegistryValueKind.String)
         Catch
         End Try
 
@@ -995,16 +998,64 @@ Module mCnfgPNCcommon
 
     ''' <summary>
     ''' CommonAppDataPath ends in a version folder, which it also creates. This keeps everything up
-    ''' to and including the last backslash, so the version folder is dropped and the result ends in
-    ''' a backslash, ready for a file name to be appended.
+    ''' to and including the last separator, so the version folder is dropped and the result ends in
+    ''' a separator, ready for a file name to be appended.
     ''' </summary>
     Public Function GetAppDataPath() As String
         Dim asd As String
         asd = Application.CommonAppDataPath
 
-        Dim LSIndex As Integer = asd.LastIndexOf("\")
+        Dim LSIndex As Integer = asd.LastIndexOf(IO.Path.DirectorySeparatorChar)
         GetAppDataPath = asd.Substring(0, LSIndex + 1)
 
+    End Function
+
+    Private Const RUN_KEY As String = "Software\Microsoft\Windows\CurrentVersion\Run"
+
+    ''' <summary>
+    ''' True when the per-user Run key holds a value called name.
+    ''' </summary>
+    Public Function IsRunAtBootUp(ByVal name As String) As Boolean
+        Dim RKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(RUN_KEY)
+        If RKey Is Nothing Then Return False
+        IsRunAtBootUp = RKey.GetValue(name) IsNot Nothing
+        RKey.Close()
+    End Function
+
+    ''' <summary>
+    ''' Adds (enable) or removes the per-user Run value called name, which starts PointNClick at
+    ''' log-on.
+    ''' </summary>
+    Public Sub RunAtBootUp(ByVal name As String, ByVal enable As Boolean)
+        Dim RKey As RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey(RUN_KEY)
+        If enable Then
+            RKey.SetValue(name, sQuote & APLdir & "PointNClick.exe" & sQuote)
+        Else
+            RKey.DeleteValue(name, False)
+        End If
+        RKey.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The product code (the subkey name) of the installed product whose DisplayName is product,
+    ''' from the Uninstall key of the current user when perUser is set, else of the machine; ""
+    ''' when none.
+    ''' </summary>
+    Public Function UninstallerProductID(ByVal product As String, ByVal perUser As Boolean) As String
+        UninstallerProductID = sEmpty
+        Dim Root As RegistryKey = If(perUser, My.Computer.Registry.CurrentUser, My.Computer.Registry.LocalMachine)
+        Dim RKey As RegistryKey = Root.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Uninstall")
+        If RKey Is Nothing Then Exit Function
+        For Each code As String In RKey.GetSubKeyNames()
+            Dim PKey As RegistryKey = RKey.OpenSubKey(code)
+            Dim found As Boolean = CStr(PKey.GetValue("DisplayName", sEmpty)) = product
+            PKey.Close()
+            If found Then
+                UninstallerProductID = code
+                Exit For
+            End If
+        Next
+        RKey.Close()
     End Function
 
 End Module
