@@ -366,6 +366,20 @@ Module PNCMacroMain
         End Try
     End Sub
     ''' <summary>
+    ''' Tells a running PointNClick to read its macro list again (WM_COPYDATA command 6).
+    ''' </summary>
+    Public Sub ReloadPNCMacros()
+        Dim hPNC As IntPtr = GetHandleByName("PointNClick", "Point-N-Click")
+        If hPNC = IntPtr.Zero Then Exit Sub
+        Dim CDS As COPYDATASTRUCT
+        CDS.dwData = New IntPtr(UWM_PNC)
+        CDS.cbData = 6
+        Dim ptr As IntPtr = System.Runtime.InteropServices.Marshal.AllocHGlobal(System.Runtime.InteropServices.Marshal.SizeOf(CDS))
+        System.Runtime.InteropServices.Marshal.StructureToPtr(CDS, ptr, False)
+        SendMessage(hPNC, WM_COPYDATA, IntPtr.Zero, ptr)
+        System.Runtime.InteropServices.Marshal.FreeHGlobal(ptr)
+    End Sub
+    ''' <summary>
     ''' Lines before the first line starting with ":" are skipped. Each ":label" line is followed by
     ''' its text lines, which run up to the next ":" line. A missing or empty file, or one with no
     ''' label line, sets AMExist to False, so XltTxt returns its defaults.
@@ -629,7 +643,7 @@ Module PNCMacroMain
 
     ''' <summary>
     ''' Returns the Point-N-Click folder beside this program's folder in common application data,
-    ''' always ending with a backslash.
+    ''' always ending with a separator.
     ''' </summary>
     Public Function GetAppDataPath() As String
         Dim pos As Integer
