@@ -4,9 +4,10 @@ set -e
 cd "$(dirname "$0")"
 ./build.sh
 dotnet build tests/PNCTests.vbproj -nologo -v q -clp:ErrorsOnly
+runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+# The tests keep their registry (~/.mono/registry) and sound setting in a home of their own.
 export HOME="$(mktemp -d)" MONO_IOMAP=all MONO_CONFIG="$PWD/bin/mono.config"
 printf 'pcm.!default { type null }\n' > "$HOME/.asoundrc"
-runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe 2>/dev/null || ls /root/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 set +e
 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/out/PNCTests.dll -noshadow -parallel none > tests/out/result.txt 2>&1
 rc=$?

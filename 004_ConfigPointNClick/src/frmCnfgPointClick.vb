@@ -646,6 +646,8 @@ Partial Friend Class frmCnfgPointClick
         mnuOptionsLeft.Checked = KV_STARTLEFT
         mnuOptionsAutoCancel.Checked = KV_AutoCancel
         mnuOptionsSingleRow.Checked = KV_SINGLEROW
+        mnuOptionsSelect.Checked = KV_SelectSound
+        mnuOptionsClick.Checked = KV_ClickSound
 
 
     End Sub
@@ -812,7 +814,7 @@ Partial Friend Class frmCnfgPointClick
     End Sub
     Public Function GetAppDataPath() As String
         Dim thePath As String = Application.CommonAppDataPath
-        Dim lastPos As Integer = thePath.LastIndexOf("\")
+        Dim lastPos As Integer = thePath.LastIndexOf(IO.Path.DirectorySeparatorChar)
         GetAppDataPath = thePath.Substring(0, lastPos + 1)
     End Function
 
@@ -943,11 +945,11 @@ Partial Friend Class frmCnfgPointClick
         Dim pnc As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Point-N-Click\Positions", True)
 
         If pnc IsNot Nothing Then
-            pnc.DeleteValue("FormWidth")
+            pnc.DeleteValue("FormWidth", False)
             ' These are the same value names RegistryGet reads at FormWidth and FormHeight2.11.
-            ' Deleting them makes the next read fall back to 0 for the form size. DeleteValue with
-            ' a name alone raises an exception when that value does not exist.
-            pnc.DeleteValue("FormHeight2.11")
+            ' Deleting them makes the next read fall back to 0 for the form size. A value that
+            ' does not exist yet is passed over.
+            pnc.DeleteValue("FormHeight2.11", False)
             pnc.Close()
         End If
         RegistryPut()
@@ -1004,7 +1006,7 @@ Partial Friend Class frmCnfgPointClick
                 Dim sFullFile As IWshShortcut
                 Dim desktopPath As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
                 sFullFile = CType(myWshShell.CreateShortcut(desktopPath & "\Point-N-ClickNET.lnk"), IWshShortcut)
-                sFullFile.TargetPath = Application.StartupPath & "\PointNClick.exe"
+                sFullFile.TargetPath = Application.StartupPath & IO.Path.DirectorySeparatorChar & "PointNClick.exe"
                 sFullFile.Save()
                 mnuOptionsDesktop.Checked = True
             Catch ex As Exception

@@ -29,10 +29,6 @@ Partial Public Class frmPointClick
     Public showstate As Boolean 'sets the state of the showonfocus property
     Dim DelayHide As Short 'counter used to delay autohide of hidden dock
     Dim RestoreHide As Short 'counter used to restore dock state after used in options - autoshow and no autoshow options can temporarily override autohide
-    ''' <summary>
-    ''' Used only as the multiplier 64 when decoding Mcode in tmrAction_Tick.
-    ''' </summary>
-    Const MOUSEEVENTF_MIDDLEUP As Integer = &H40
 	
 	''' <summary>
 	''' This is a copy of CtrlType taken when the control became Hover.

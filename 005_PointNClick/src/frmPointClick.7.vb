@@ -109,7 +109,7 @@ POPuP:      PncProcs = Process.GetProcessesByName("PointNClick")
         hCursor = 0
         hOldCursor = 0
         'Get the application path, see if you have a valid path
-        If Not My.Application.Info.DirectoryPath.EndsWith("\") Then APLdir = My.Application.Info.DirectoryPath & "\" Else APLdir = My.Application.Info.DirectoryPath
+        If Not My.Application.Info.DirectoryPath.EndsWith(IO.Path.DirectorySeparatorChar) Then APLdir = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar Else APLdir = My.Application.Info.DirectoryPath
         PNCDataPath = GetAppDataPath()
         'Help file
         HelpFile = APLdir & "Point-N-Click.chm"
