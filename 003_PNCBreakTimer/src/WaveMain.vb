@@ -1,8 +1,7 @@
 Option Strict Off
 Option Explicit On
-Imports Microsoft.Win32
 ''' <summary>
-''' The break timer's shared state, its settings in HKCU\software\Point-N-Click (the layout
+''' The break timer's shared state, its settings (read with mRegistry, in the layout
 ''' ConfigPointNClick writes) and the messages it exchanges with PointNClick. Sound is WavPlay's.
 ''' </summary>
 Module WaveMain
@@ -32,24 +31,5 @@ Module WaveMain
     Public Sub RegistryGet()
         KV_UseTimer = CShort(GetValue("Settings", "UseTimer", 30))
         KV_UseTimerReset = CShort(GetValue("Settings", "UseTimerReset", 10))
-    End Sub
-
-    ''' <summary>
-    ''' The value stored under software\Point-N-Click\section, or defaultobj when there is none.
-    ''' </summary>
-    Public Function GetValue(ByVal section As String, ByVal key As String, ByVal defaultobj As Object) As Object
-        Using RKey As RegistryKey = Registry.CurrentUser.OpenSubKey("software\Point-N-Click\" & section)
-            If RKey Is Nothing Then Return defaultobj
-            Return RKey.GetValue(key, defaultobj)
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' Stores the value as text, as every part of the suite does.
-    ''' </summary>
-    Public Sub SetValue(ByVal section As String, ByVal key As String, ByVal value As Object)
-        Using RKey As RegistryKey = Registry.CurrentUser.CreateSubKey("software\Point-N-Click\" & section)
-            RKey.SetValue(key, CStr(value), RegistryValueKind.String)
-        End Using
     End Sub
 End Module
