@@ -319,7 +319,8 @@ Partial Public Class frmPointClick
 	
 	''' <summary>
 	''' Arms the chosen click type. The highlight is set before ClearAllClicks, which skips this
-	''' button's own index so the highlight stays. Action takes the button's ImageIndex.
+	''' button's own index so the highlight stays. Action takes the button's ImageIndex, except for
+	''' Cancel.
 	''' </summary>
 	Public Sub DoClicks(ByVal CArray_local As System.Windows.Forms.Control)
 		CArray_local.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
@@ -328,7 +329,10 @@ Partial Public Class frmPointClick
 		System.Windows.Forms.Application.DoEvents()
 		cButtonPressed = CArray_local
 		ClearAllClicks(CShort((CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex))
-		Action = CShort((CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex)
+		' Cancel leaves Action as it is, so DoCancel still sees a held button and releases it.
+		If CType(cButtonPressed, System.Windows.Forms.Button).ImageIndex <> 9 And CType(cButtonPressed, System.Windows.Forms.Button).ImageIndex <> MacroCancel Then
+			Action = CShort((CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex)
+		End If
 		RepeatFirstMove = True
 		Select Case (CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex
 			Case 2

@@ -76,15 +76,14 @@ Partial Public Class frmPointClick
             Case 1      ' SHIFT
                 ' inShift stays True only while this shortcut changes the check state and colour.
                 inShift = True
-                ' 190526 corrected indexing of GetRctl(Shift) 
                 If CType(chkShift(keyIndex), CheckBox).CheckState = CheckState.Checked Then
                     CType(chkShift(keyIndex), CheckBox).BackColor = System.Drawing.SystemColors.Control
                     CType(chkShift(keyIndex), System.Windows.Forms.CheckBox).CheckState = System.Windows.Forms.CheckState.Unchecked
-                    GetRctl(CType(chkShift(1), CheckBox), Drawing.SystemColors.Control.ToArgb)
+                    GetRctl(CType(chkShift(keyIndex), CheckBox), Drawing.SystemColors.Control.ToArgb)
                 Else
                     CType(chkShift(keyIndex), CheckBox).BackColor = ColorTranslator.FromOle(KV_Red)
                     CType(chkShift(keyIndex), System.Windows.Forms.CheckBox).CheckState = System.Windows.Forms.CheckState.Checked
-                    GetRctl(CType(chkShift(1), CheckBox), KV_Red)
+                    GetRctl(CType(chkShift(keyIndex), CheckBox), KV_Red)
                 End If
                 inShift = False
             Case 2      ' OPTION
