@@ -3,8 +3,9 @@ Partial Public Class frmPointClick
 
     ''' <summary>
     ''' Reads every setting the panel uses, with the keys and defaults ConfigPointNClick writes, the
-    ''' exclude list and the keyboard shortcuts, and hooks the keyboard while shortcuts are on. The
-    ''' parameter is never read.
+    ''' exclude list and the keyboard shortcuts, sets the transparency and hooks the keyboard while
+    ''' shortcuts are on, so a reload (message 0) applies them to the running panel. The parameter
+    ''' is never read.
     ''' </summary>
     Public Sub RegistryGet(ByVal all As Boolean)
         KV_Version = My.Application.Info.Version.ToString
@@ -21,6 +22,7 @@ Partial Public Class frmPointClick
         KV_CMDREPEAT = Val(GetValue("Settings", "CMDREPEAT", -1))
         KV_STARTLEFT = CBool(GetValue("Settings", "DefaultLeft", False))
         KV_GHOST = CByte(GetValue("Settings", "Transparency", 255))
+        Opacity = KV_GHOST / 255
         KV_ACTIVEHIDE = CBool(GetValue("Settings", "ActiveHide", True))
         KV_MACROHIDE = CBool(GetValue("Settings", "MacroHide", True))
         ' Timer intervals stay at least 1 ms; the click timer runs at half the tracker interval.
