@@ -447,9 +447,10 @@ Partial Public Class frmPointClick
 			
 			
 			If Playback Then
-				' During playback only a command button with ImageIndex 9 is acted on. Other
-				' controls, including list and record boxes whose Index stays 0, are skipped.
-				If (Index <> 9) Or (Index = 14) Then
+				' During playback only the cancel button (ImageIndex 9, MacroCancel while playing) is
+				' acted on. Other controls, including list and record boxes whose Index stays 0, are
+				' skipped.
+				If (Index <> 9 And Index <> MacroCancel) Or (Index = 14) Then
 					tmrClick.Interval = 90
 					tmrClick.Enabled = True
 					Exit Sub
@@ -472,8 +473,9 @@ Partial Public Class frmPointClick
 				
 				Case 0 'Command buttons
 					If Mouse_Active Then
-						' ImageIndex 9 still fires while a mouse action is active.
-						If (Index <> 9) Then 'allow reentrant drag clicks
+						' ImageIndex 9 (MacroCancel while recording or playing) still fires while a mouse
+						' action is active.
+						If (Index <> 9 And Index <> MacroCancel) Then 'allow reentrant drag clicks
 							tmrClick.Interval = 90
 							tmrClick.Enabled = True
 							Exit Sub
@@ -559,6 +561,8 @@ Partial Public Class frmPointClick
 		Select Case Wndproc_function
 			Case 0 'FIXES MESSED REGISTRY
                 RegistryGet(True)
+                ' The settings tool may have marked another start-up macro in PNCMacro.cfg.
+                LoadMacros()
 				
 			Case 7 '-- Resizes all windows
 				

@@ -53,9 +53,10 @@ Partial Public Class frmPointClick
             sw = New System.IO.StreamWriter(fs)
             sw.WriteLine(MacroCount.ToString())
             For ctl = 0 To MaxList - 1
-                ' Entries with an empty name are not written.
+                ' Entries with an empty name are not written. The start-up macro (IniMacro) keeps
+                ' its negative count.
                 If MacroList(ctl).name <> "" Then
-                    sw.WriteLine("""" & MacroList(ctl).name & """" & "," & MacroList(ctl).count.ToString)
+                    sw.WriteLine("""" & MacroList(ctl).name & """" & "," & If(ctl = IniMacro, -MacroList(ctl).count, MacroList(ctl).count).ToString)
                     For c = 0 To MacroList(ctl).count - 1
                         sw.WriteLine(MacroList(ctl).clicks(c).key.ToString & "," & MacroList(ctl).clicks(c).code.ToString)
                     Next c
