@@ -575,6 +575,10 @@ static void *hook_thread(void *arg)
         }
         pthread_mutex_unlock(&q_mtx);
         post_to_installer();
+        /* A key press is held at least as long as a finger holds it, so the program's timer that
+         * the hook procedure starts can tick before the release arrives (Mono's timers tick about
+         * every 30 ms; a typed chord can last less). */
+        if (ev.type == KeyPress) usleep(60000);
     }
     return NULL;
 }

@@ -341,10 +341,9 @@ Public Class MacroAndRemoteTests
         End Using
     End Sub
 
-    ''' <summary>Presses the key through the X display and holds it a moment, as a finger does.</summary>
+    ''' <summary>Types the key through the X display at once, as xdotool key does.</summary>
     Private Shared Sub Press(ByVal vk As Integer)
         keybd_event(CByte(vk), 0, 0, 0)
-        Pump(Function() False, 100)
         keybd_event(CByte(vk), 0, 2, 0)
     End Sub
 
