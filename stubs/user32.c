@@ -532,8 +532,9 @@ static void *post_thread(void *arg)
     (void)arg;
     MONO(mono_thread_attach)(ui_domain);
     void *args[] = { MONO(mono_gchandle_get_target)(ui_deliver) };
-    mono_call(mono_class("System.Windows.Forms", "Control"), "BeginInvoke", 1,
-              MONO(mono_gchandle_get_target)(ui_control), args);
+    void *ctl = MONO(mono_gchandle_get_target)(ui_control);
+    if (ctl && args[0]) /* none once the hook is gone: a key that was still queued is dropped */
+        mono_call(mono_class("System.Windows.Forms", "Control"), "BeginInvoke", 1, ctl, args);
     MONO(mono_thread_detach)(MONO(mono_thread_current)());
     return NULL;
 }
