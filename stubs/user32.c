@@ -299,7 +299,11 @@ __attribute__((constructor)) static void map_shared(void)
     int fd = shm_open(name, O_RDWR | O_CREAT, 0600);
     if (fd < 0) return;
     if (ftruncate(fd, sizeof *shm) == 0) {
+#ifdef MAP_32BIT
         void *p = mmap(NULL, sizeof *shm, PROT_READ | PROT_WRITE, MAP_SHARED | MAP_32BIT, fd, 0);
+#else   /* x86-64 only: elsewhere (aarch64) a hint address asks for the block below 2 GB */
+        void *p = mmap((void *)0x40000000, sizeof *shm, PROT_READ | PROT_WRITE, MAP_SHARED, fd, 0);
+#endif
         if (p != MAP_FAILED && (uintptr_t)p < 0x80000000u) shm = p;
     }
     close(fd);
