@@ -219,7 +219,8 @@ Public Class MacroAndRemoteTests
     <Fact>
     Public Sub TheDefaultMacroOfTheSettingsToolOutlivesARecordingAndPlaysAtStart()
         Using t As New Target
-            Using f = Start("2", """A"",1", "3,0", """B"",1", "6,0")
+            ' B stands first in the file and second in the sorted list.
+            Using f = Start("2", """B"",1", "3,0", """A"",1", "6,0")
                 ConfigPointNClick.mCnfgPNCcommon.PNCDataPath = Folder
                 ConfigPointNClick.mMonitors.LoadMonitors()
                 Using d As New ConfigPointNClick.frmMacroSelect
@@ -232,7 +233,7 @@ Public Class MacroAndRemoteTests
                 Fire(f, "tmrRegistry_Tick")
                 RecordOne(f)
                 Assert.Equal("save", Started("PNCMacro.exe"))
-                Assert.Equal(Lines("2", """A"",1", "3,0", """B"",-1", "6,0", """"",1", "3,0"), Cfg())
+                Assert.Equal(Lines("2", """B"",-1", "3,0", """A"",1", "6,0", """"",1", "3,0"), Cfg())
             End Using
             Using f = Start()
                 Fire(f, "tmr_InitialClick_Tick")
@@ -286,20 +287,27 @@ Public Class MacroAndRemoteTests
     End Sub
 
     <Fact>
-    Public Sub TwoSavedAreasBecomeHotSpotsThatDoTheirButtonsUntilTheBoxIsUnchecked()
+    Public Sub SavedAreasBecomeHotSpotsThatDoTheirButtonsAfterAReloadUntilTheBoxIsUnchecked()
         SetValue("Settings", "RAMBVisual", True)
         SaveArea("L", 900, 100)
+        SaveArea("S", 900, 600)
         SaveArea("RL", 1060, 100)
         Using t As New Target, f As frmPointClick = Start()
             Arm(f, Centre(f._chkShift_6))
-            Assert.Equal(2S, RAMBCount)
+            Assert.Equal(3S, RAMBCount)
             Assert.Equal(New Point(900, 100), RAMBArray(0).frmHotSpot.Location)
-            Assert.Equal(New Point(1060, 100), RAMBArray(1).frmHotSpot.Location)
-            Assert.True(RAMBArray(1).frmHotSpot.Visible)
-            ' The left click area, then the right-then-left one.
+            Assert.Equal(New Point(1060, 100), RAMBArray(2).frmHotSpot.Location)
+            Assert.True(RAMBArray(2).frmHotSpot.Visible)
+            ' The left click area (beside the Shift area), then the right-then-left one.
             Arm(f, New Point(950, 140)) : RestAt(f, P1) : t.WaitFor(1)
             Arm(f, New Point(1110, 140)) : RestAt(f, P2) : t.WaitFor(2) : RestAt(f, P3)
             Assert.Equal({"Left " & P1.ToString, "Right " & P2.ToString, "Left " & P3.ToString}, t.WaitFor(3))
+            ' The settings tool moves the left click area and has the panel reload.
+            SaveArea("L", 900, 300)
+            SendCopyData(f, UWM_PNC, 0)
+            Fire(f, "tmrRegistry_Tick")
+            Arm(f, New Point(950, 340)) : RestAt(f, P1)
+            Assert.Equal("Left " & P1.ToString, t.WaitFor(4)(3))
             Dim spot As Form = RAMBArray(0).frmHotSpot
             Arm(f, Centre(f._chkShift_6))
             Assert.Equal(0S, RAMBCount)

@@ -242,7 +242,7 @@ Public Class PointNClickClickTests
     End Sub
 
     <Fact>
-    Public Sub ConfigureStartsTheSettingsToolAndHidesRemoteAreasUntilItCloses()
+    Public Sub ConfigureStartsTheSettingsToolAndStopsRemoteAreasAndAutoHideUntilItCloses()
         SetValue("RAMBSettings", "RAMBLON", True)
         Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "pnc-configure-" & Process.GetCurrentProcess().Id)
         IO.Directory.CreateDirectory(dir)
@@ -252,6 +252,7 @@ Public Class PointNClickClickTests
         Using f = Start()
             APLdir = dir & IO.Path.DirectorySeparatorChar
             f.DoShift(f._chkShift_6)
+            f.DoShift(f._chkShift_5)
             Assert.Equal(1S, RAMBCount)
             f.DoClicks(f._cmdKeys_1)
             Dim until As Date = Now.AddSeconds(2)
@@ -262,10 +263,14 @@ Public Class PointNClickClickTests
             Assert.True(CPNC_Active)
             Assert.Equal(0S, RAMBCount)
             Assert.Equal(CheckState.Unchecked, f._chkShift_6.CheckState)
+            Assert.Equal(CheckState.Unchecked, f._chkShift_5.CheckState)
             SendCopyData(f, UWM_PNC, 1)
             Assert.False(CPNC_Active)
             Assert.Equal(CheckState.Checked, f._chkShift_6.CheckState)
             Assert.Equal(1S, RAMBCount)
+            ' The dock timer turns auto-hide back on once its start-up delay has run out.
+            For i As Integer = 1 To 5 : Fire(f, "tmrDockHide_Tick") : Next
+            Assert.Equal(CheckState.Checked, f._chkShift_5.CheckState)
             f.Close()
         End Using
         IO.Directory.Delete(dir, True)

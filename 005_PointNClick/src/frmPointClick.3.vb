@@ -561,6 +561,9 @@ Partial Public Class frmPointClick
 		Select Case Wndproc_function
 			Case 0 'FIXES MESSED REGISTRY
                 RegistryGet(True)
+                ' RegistryGet reads the saved RAMB state; open hot spots are built again at the
+                ' placements just read, and with none open the remote areas stay off.
+                If RAMBCount > 0 Then KillRAMB() : StartRAMB() Else KV_RAMB = False
                 ' The settings tool may have marked another start-up macro in PNCMacro.cfg.
                 LoadMacros()
 				
@@ -710,7 +713,7 @@ Partial Public Class frmPointClick
         If KV_BaselineFlags = 3 Then
             ' A start-up macro takes priority over every other start-up option.
             If IniMacro <> -1 Then
-                frmSelectMacro.lstMacro.SelectedIndex = IniMacro
+                frmSelectMacro.lstMacro.SelectedIndex = frmSelectMacro.lstMacro.Items.IndexOf(MacroList(IniMacro).name)
                 Exit Sub
             End If
 

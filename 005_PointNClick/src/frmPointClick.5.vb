@@ -126,7 +126,7 @@ Partial Public Class frmPointClick
 		If KV_RAMB And KV_RAMBVisual Then
 			Dim i As Short
 			For i = 0 To RAMBCount - 1
-				If RAMBArray(i).CAIndex = 0 And Not CType(RAMBArray(i).CArray, System.Windows.Forms.Button).ImageIndex = key Then
+				If RAMBArray(i).CAIndex = 0 AndAlso Not CType(RAMBArray(i).CArray, System.Windows.Forms.Button).ImageIndex = key Then
 					RAMBArray(i).frmHotSpot.BackColor = System.Drawing.SystemColors.Control
 				End If
 			Next 
@@ -397,8 +397,8 @@ Partial Public Class frmPointClick
 					Else
 						RestoreHide = 2
 					End If
-					chkshift(5).CheckState = System.Windows.Forms.CheckState.Unchecked
 					chkshift(5).BackColor = System.Drawing.SystemColors.Control
+					chkshift(5).CheckState = System.Windows.Forms.CheckState.Unchecked
 					GetRctl(chkshift(5), System.Drawing.SystemColors.Control.ToArgb())
 					If SoundON Or RAMBSoundOn Then StopCursor()
 					If Not KV_SelectSound Then
