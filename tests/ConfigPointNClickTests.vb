@@ -168,14 +168,22 @@ Public Class ConfigPointNClickTests
     End Sub
 
     <Fact>
-    Public Sub ExcludeProgramsSavesTheList()
-        Using d As New frmTaskList
-            d.lstTasks.Items.Add("gedit")
-            d.lstTasks.SelectedIndex = 0
-            Fire(d, "cmdAdd_Click")
-            Fire(d, "cmdOk_Click")
+    Public Sub ExcludeProgramsListsTheProgramsWithAWindowAndSavesTheOneAdded()
+        KV_FileCount = 0
+        Using xev As Process = Process.Start(New ProcessStartInfo("xev") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim until As Date = Now.AddSeconds(5)
+            Do While GetOpenWindowsFromPID(xev.Id).Count = 0 And Now < until
+                Threading.Thread.Sleep(50)
+            Loop
+            Using d As New frmTaskList
+                d.Show()
+                d.lstTasks.SelectedItem = "xev"
+                Fire(d, "cmdAdd_Click")
+                Fire(d, "cmdOk_Click")
+            End Using
+            xev.Kill()
         End Using
-        Assert.Equal("gedit", Reg("ExcludePrograms", "FILE0"))
+        Assert.Equal("xev", Reg("ExcludePrograms", "FILE0"))
         Assert.Equal("", Reg("ExcludePrograms", "FILE1"))
     End Sub
 
@@ -303,6 +311,14 @@ Public Class ConfigPointNClickTests
             Fire(d, "cmdCancel_Click")
         End Using
         Assert.Equal("200", Reg("Positions", "FormWidth"))
+        ' Single Row Form leaves no size: the dialog starts from the panel's default size.
+        KV_FormHeight = 0 : KV_FormWidth = 0
+        Using d As New frmResize
+            d.Show()
+            Assert.Equal(210, d.hscWidth.Value)
+            Scroll(d, "hscWidth_Scroll", d.hscWidth, 220)
+            Assert.Equal("280", Reg("Positions", "FormHeight2.11"))
+        End Using
     End Sub
 
     <Fact>
@@ -320,15 +336,30 @@ Public Class ConfigPointNClickTests
     End Sub
 
     <Fact>
-    Public Sub UninstallRemovesTheSettingsAndFindsTheProductCode()
-        SetValue("Shortcuts", "Count", 0)
+    Public Sub UninstallEndsTheRunningPanelWithoutItsSaveRemovesTheSettingsAndFindsTheProductCode()
+        SetValue("Settings", "BaselineFlags", 3)
+        Dim bin As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "bin")) & IO.Path.DirectorySeparatorChar
+        Using panel As Process = Process.Start(New ProcessStartInfo(bin & "PointNClick.exe") With {.UseShellExecute = False})
+            Dim until As Date = Now.AddSeconds(15)
+            Do While GetHandleByName("PointNClick", "Point-N-Click") = IntPtr.Zero And Now < until
+                Threading.Thread.Sleep(100)
+            Loop
+            ' The uninstaller's command line, then "I intend to reinstall" unchecked and Remove.
+            Using tool As Process = Process.Start(New ProcessStartInfo(bin & "ConfigPointNClick.exe", "Uninstall") With {.UseShellExecute = False, .RedirectStandardError = True})
+                For Each control As String In {"^I intend", "^Remove Point"}
+                    Using xdo As Process = Process.Start("xdotool", "search --sync --name """ & control & """ mousemove --window %1 5 5 click 1")
+                        If Not xdo.WaitForExit(10000) Then xdo.Kill()
+                    End Using
+                Next
+                Assert.True(tool.WaitForExit(10000))
+                Assert.Contains("MsiExec /X", tool.StandardError.ReadToEnd())
+            End Using
+            Assert.True(panel.WaitForExit(10000))
+        End Using
+        Assert.False(IO.Directory.Exists(IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), ".mono", "registry", "CurrentUser", "software", "point-n-click")))
         Dim products = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Uninstall")
         products.CreateSubKey("{0F0E0D0C-1111-2222-3333-444455556666}").SetValue("DisplayName", "Point-N-Click")
         products.CreateSubKey("{AAAAAAAA-1111-2222-3333-444455556666}").SetValue("DisplayName", "Other")
-        Using d As New frmUninstall
-            CallPrivate(d, "RegRemoveKeys")
-        End Using
-        Assert.Equal("", Reg("Shortcuts", "Count"))
         Assert.Equal("{0F0E0D0C-1111-2222-3333-444455556666}", UninstallerProductID("Point-N-Click", True), ignoreCase:=True)
         Assert.Equal("", UninstallerProductID("Point-N-Click Pro", True))
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\Windows\CurrentVersion\Uninstall")

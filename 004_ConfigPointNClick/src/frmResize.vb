@@ -30,6 +30,9 @@ Class frmResize
 	Private Sub frmResize_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		CenterForm(Me)
 		XltDesignConstants()
+		' A missing size (0, as Single Row Form leaves it) is the panel's default size, 210 by 280.
+		If KV_FormHeight = 0 Then KV_FormHeight = 280
+		If KV_FormWidth = 0 Then KV_FormWidth = 210
 		' Scrolling saves to the registry at once, so the starting size is kept here for Cancel.
 		oldHeight = KV_FormHeight
 		oldWidth = KV_FormWidth
@@ -48,9 +51,12 @@ Class frmResize
 		' reachable. For example, MaxHeight 100 with LargeChange 100 gives Maximum 199.
 		vscHeight.Maximum = MaxHeight + vscHeight.LargeChange - 1
 		' Minimum and Maximum are set first, as a Value outside them throws.
+		' The dialog starts from a size inside the scroll bars' range.
+		vHeight = Math.Min(Math.Max(vHeight, MinHeight), MaxHeight)
 		vscHeight.Value = vHeight
 		hscWidth.Minimum = MinWidth
 		hscWidth.Maximum = MaxWidth + hscWidth.LargeChange - 1
+		hWidth = Math.Min(Math.Max(hWidth, MinWidth), MaxWidth)
 		hscWidth.Value = hWidth
 		noUpdate = False
 	End Sub

@@ -111,8 +111,8 @@ Friend Class frmTaskList
         ScanTaskList = Diagnostics.Process.GetProcesses
         lstTasks.Items.Clear()
         For Each ScanTask In ScanTaskList
-            ' Only processes with a main window are listed.
-            If Not ScanTask.MainWindowHandle.ToInt32 = 0 Then
+            ' Only processes with a titled top-level window are listed.
+            If GetOpenWindowsFromPID(ScanTask.Id).Count > 0 Then
                 With ScanTask
                     If .ProcessName <> "Wuser32" And .ProcessName <> "explorer" Then
                         Select Case .ProcessName
@@ -136,6 +136,6 @@ Friend Class frmTaskList
                 End With
             End If
         Next ScanTask
-        lstTasks.SelectedIndex = 0
+        If lstTasks.Items.Count > 0 Then lstTasks.SelectedIndex = 0
     End Sub
 End Class

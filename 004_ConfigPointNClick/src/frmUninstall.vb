@@ -98,6 +98,17 @@ Friend Class frmUninstall
             hPNC = GetHandleByName("PointNClick", "Point-N-Click")
             ' A zero handle means no window was found, and nothing is sent.
             If hPNC Then
+                ' With the settings removed, command 2 first makes the panel close without saving
+                ' them again.
+                If chkWillBeBack.CheckState = System.Windows.Forms.CheckState.Unchecked Then
+                    Dim cds As COPYDATASTRUCT
+                    cds.dwData = CType(UWM_PNC, IntPtr)
+                    cds.cbData = 2
+                    Dim ptr As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(Runtime.InteropServices.Marshal.SizeOf(cds))
+                    Runtime.InteropServices.Marshal.StructureToPtr(cds, ptr, False)
+                    mCnfgPNCcommon.SendMessage(hPNC, WM_COPYDATA, meHandle, ptr)
+                    Runtime.InteropServices.Marshal.FreeHGlobal(ptr)
+                End If
                 ' SendMessage blocks until the target window has handled WM_CLOSE. RV is stored
                 ' but never tested.
                 RV = SendMessage(hPNC, WM_CLOSE, 0, 0)
