@@ -86,8 +86,9 @@ Friend Class frmUninstall
 
 
     ''' <summary>
-    ''' Sends WM_CLOSE to the running helper windows, then starts the Windows Installer removal and
-    ''' ends this process without waiting for it.
+    ''' Sends WM_CLOSE to the running helper windows (the panel first gets command 2 when the
+    ''' settings were removed), then starts the Windows Installer removal and ends this process
+    ''' without waiting for it.
     ''' </summary>
     Private Sub RunUninstaller()
         Dim PNCFiles() As Process
