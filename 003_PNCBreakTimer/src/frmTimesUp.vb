@@ -96,16 +96,20 @@ Friend Class frmTimesUp
             If hPNC Then
                 Dim CDS As New COPYDATASTRUCT
                 ' dwData carries the shared message id so the receiver can tell these messages
-                ' apart, and lpData 1 announces the start (GoAway sends 0).
+                ' apart, and lpData points to the four bytes of the flag 1 that announces the
+                ' start (GoAway sends no data).
+                Dim ptrFlag As IntPtr = AllocHGlobal(4)
+                WriteInt32(ptrFlag, 1)
                 CDS.dwData = UWM_PNC
                 CDS.cbData = 4
-                CDS.lpData = 1&
+                CDS.lpData = ptrFlag
                 ' SendMessage returns only after the receiver has handled the message, so the
-                ' block can be freed right after it.
+                ' blocks can be freed right after it.
                 Dim ptrCDS As IntPtr = AllocHGlobal(SizeOf(CDS))
                 StructureToPtr(CDS, ptrCDS, False)
                 Rv = SendMessage(hPNC, WM_COPYDATA, Me.Handle, ptrCDS)
                 FreeHGlobal(ptrCDS)
+                FreeHGlobal(ptrFlag)
             End If
         End If
 
