@@ -330,14 +330,16 @@ Module PNCMacroMain
     End Sub
     ''' <summary>
     ''' Writes the layout LoadMacros reads. The header is MacroCount, so it must equal the number of
-    ''' entries with a non-empty name, or the next load misreads the file.
+    ''' entries with a non-empty name, or the next load misreads the file. It is written to
+    ''' PNCMacro.tmp first, which then takes the place of PNCMacro.cfg, so a failure on the way
+    ''' leaves the saved macros as they were.
     ''' </summary>
     Public Sub SaveMacros()
         Dim m, i, c As Short
         Dim iFile As System.IO.FileStream = Nothing
         Try
             'first try to find the macros file
-            iFile = New System.IO.FileStream(PNCDataPath & "PNCMacro.cfg", System.IO.FileMode.Create, System.IO.FileAccess.Write)
+            iFile = New System.IO.FileStream(PNCDataPath & "PNCMacro.tmp", System.IO.FileMode.Create, System.IO.FileAccess.Write)
             Dim sw As New System.IO.StreamWriter(iFile)
 
             sw.WriteLine(MacroCount.ToString())
@@ -358,6 +360,7 @@ Module PNCMacroMain
             Next
             sw.Flush()
             iFile.Close()
+            If System.IO.File.Exists(PNCDataPath & "PNCMacro.cfg") Then System.IO.File.Replace(PNCDataPath & "PNCMacro.tmp", PNCDataPath & "PNCMacro.cfg", Nothing) Else System.IO.File.Move(PNCDataPath & "PNCMacro.tmp", PNCDataPath & "PNCMacro.cfg")
         Catch ex As Exception
             If Not iFile Is Nothing Then
                 iFile.Close()
@@ -631,9 +634,9 @@ Module PNCMacroMain
         If (KV_FormTop < wdTop) Then KV_FormTop = wdTop
         If (KV_FormTop > (wdTop + wdHeight) - KV_FormHeight) Then KV_FormTop = wdTop + wdHeight - KV_FormHeight
 
-        If (KV_FormLeft < Monitors(CurrentMonitor).WorkingArea.Left) Then KV_FormLeft = KV_FormLeft + _
+        If (KV_FormLeft < Monitors(CurrentMonitor).WorkingArea.Left) Then KV_FormLeft = _
                         Monitors(CurrentMonitor).WorkingArea.Left + 1
-        If (KV_FormLeft > Monitors(CurrentMonitor).WorkingArea.Right) Then KV_FormLeft = KV_FormLeft + _
+        If (KV_FormLeft > Monitors(CurrentMonitor).WorkingArea.Right) Then KV_FormLeft = _
                             Monitors(CurrentMonitor).WorkingArea.Right - 1
         If (KV_FormTop < Monitors(CurrentMonitor).WorkingArea.Top) Then KV_FormTop = Monitors(CurrentMonitor).WorkingArea.Top + 1
         If (KV_FormTop > Monitors(CurrentMonitor).WorkingArea.Bottom) Then KV_FormTop = _

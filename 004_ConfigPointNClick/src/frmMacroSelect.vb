@@ -24,6 +24,8 @@ Friend Class frmMacroSelect
     End Structure
 	
     Private MacroList() As Macro
+    ' Set when PNCMacro.cfg is there but cannot be read, so OK leaves the file as it is.
+    Private Unreadable As Boolean
 
 	Public kill_Renamed As Boolean
 	
@@ -136,6 +138,7 @@ Friend Class frmMacroSelect
 		Catch ex As Exception
             MacroCount = 0
             MaxList = 0
+            Unreadable = Not fs Is Nothing
 			lstSelectMacro.Items.Clear()
             If Not fs Is Nothing Then
                 fs.Close()
@@ -175,11 +178,14 @@ Friend Class frmMacroSelect
 		Dim j, k, cnt As Short
 		Dim fs As FileStream = Nothing
 		
+		If Unreadable Then Exit Sub
 		Try
 			' =================================================================
 			' save macros
 			' =================================================================
-			fs = New FileStream(PNCDataPath & "PNCMacro.cfg", FileMode.Create, FileAccess.Write)
+			' The list is written to PNCMacro.tmp first, and that file then takes the place of
+			' PNCMacro.cfg, so a failure on the way leaves the saved macros as they were.
+			fs = New FileStream(PNCDataPath & "PNCMacro.tmp", FileMode.Create, FileAccess.Write)
 			Dim MacroFile As New StreamWriter(fs)
 			MacroFile.WriteLine(MacroCount.ToString)
 
@@ -202,13 +208,14 @@ Friend Class frmMacroSelect
             Next j
 			MacroFile.Flush()
 			fs.Close()
+			If File.Exists(PNCDataPath & "PNCMacro.cfg") Then File.Replace(PNCDataPath & "PNCMacro.tmp", PNCDataPath & "PNCMacro.cfg", Nothing) Else File.Move(PNCDataPath & "PNCMacro.tmp", PNCDataPath & "PNCMacro.cfg")
 
 		Catch ex As Exception
-            ' After the file is closed, the End statement below terminates the whole application.
+            ' The file is closed and the failure is shown; the dialog then closes as after a save.
             If Not fs Is Nothing Then
                 fs.Close()
             End If
-            End
+            MsgBox("PNCMacro.cfg not saved." & vbCrLf & ex.Message, vbOKOnly, Me.Text)
         End Try
 
 

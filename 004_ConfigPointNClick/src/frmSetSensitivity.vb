@@ -261,7 +261,7 @@ Friend Class frmSetSensitivity
 	Private Sub Start_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Start.Click
 		
 		'set these bogus values as flags...
-		minx = 999999
+		minx = -999999
 		miny = 999999
 		maxx = -999999
 		maxy = -999999

@@ -74,11 +74,11 @@ Friend Class frmSetUseTimer
         ' Only the first process with that name is checked; a zero handle falls back to centring.
         If (ProcList IsNot Nothing) And (ProcList.Length > 0) Then
             cmdShow = CInt(ProcList(0).Handle)
-            ' Y is 20 in screen coordinates, not offset by the working-area top. X example: left
-            ' 0, width 1920, form 304 wide gives 0 + (1920 - 304) / 2 = 808.
+            ' Y is 20 below the working-area top. X example: left 0, width 1920, form 304 wide
+            ' gives 0 + (1920 - 304) / 2 = 808.
             If (cmdShow <> 0) Then
                 ' Place at top of screen
-                Me.SetBounds(DisplayLeftPixels + (DisplayWidthPixels - Me.Width) / 2, 20, 0, 0, Windows.Forms.BoundsSpecified.X Or Windows.Forms.BoundsSpecified.Y)
+                Me.SetBounds(DisplayLeftPixels + (DisplayWidthPixels - Me.Width) / 2, DisplayTopPixels + 20, 0, 0, Windows.Forms.BoundsSpecified.X Or Windows.Forms.BoundsSpecified.Y)
             Else
                 ' Center in screen
                 Me.SetBounds(DisplayLeftPixels + (DisplayWidthPixels - Me.Width) / 2, DisplayTopPixels + (DisplayHeightPixels - Me.Height) / 2, 0, 0, Windows.Forms.BoundsSpecified.X Or Windows.Forms.BoundsSpecified.Y)

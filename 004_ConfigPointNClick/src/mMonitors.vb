@@ -145,8 +145,8 @@ Module mMonitors
 	End Sub
 	
 	''' <summary>
-	''' Monitors must already be loaded, because the lookup reads Monitors at an AllScreens index. A
-	''' match returns a cache slot. After a reload it returns an AllScreens index instead.
+	''' The point's screen is compared with the cached slots of the same AllScreens index. A match
+	''' returns a cache slot. After a reload it returns an AllScreens index instead.
 	''' </summary>
 	Public Function GetMonitorFromPoint(ByRef X As Integer, ByRef Y As Integer, ByRef dwflags As Integer) As Integer
 		Dim lMonitor, i As Integer
@@ -199,10 +199,10 @@ Module mMonitors
     End Function
 	
 	''' <summary>
-	''' Always returns -1. It throws if lMonitor is outside the cached array.
+	''' Always returns -1. lMonitor is an index in Screen.AllScreens, not a cache slot.
 	''' </summary>
 	Private Function GetMonitorInformation(ByVal lMonitor As Integer, ByRef cMon As System.Windows.Forms.Screen) As Integer
-        cMon = Monitors(lMonitor)
+        cMon = System.Windows.Forms.Screen.AllScreens(lMonitor)
 		GetMonitorInformation = -1
 	End Function
 	
