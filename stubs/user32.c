@@ -625,7 +625,7 @@ ALIAS(SetWindowsHookExA, SetWindowsHookEx)
 ALIAS(SetWindowsHookExW, SetWindowsHookEx)
 
 /* There is no other hook in the chain, so nothing further handles the key. */
-EXPORT int CallNextHookEx(int hook, int code, intptr_t wParam, KBDLLHOOKSTRUCT kb)
+EXPORT int CallNextHookEx(int hook, int code, intptr_t wParam, const KBDLLHOOKSTRUCT *kb)
 {
     (void)hook; (void)code; (void)wParam; (void)kb;
     return 0;

@@ -201,6 +201,29 @@ Public Class MacroAndRemoteTests
     End Sub
 
     <Fact>
+    Public Sub TheShownMacroListKeepsItsHeightCapAndFollowsThePanelAndThePointerOffBothIsOffTheControls()
+        SetValue("Settings", "MacroHide", False)
+        Dim cfg As New List(Of String) From {"30"}
+        For i As Integer = 1 To 30 : cfg.Add("""M" & i & """,1") : cfg.Add("3,0") : Next
+        Using f = Start(cfg.ToArray())
+            Dim m As frmSelectMacro = PointNClick.My.MyProject.Forms.frmSelectMacro
+            Assert.True(MacroScroll)
+            Assert.True(m.Height < f.Height)
+            ' The list sits at the panel's right edge; a panel moved only down takes it along.
+            m.Left = f.Right : m.locate()
+            f.Top += 40 : m.locate()
+            Assert.Equal(f.Bottom, m.Bottom)
+            ' The pointer off the panel and off the list ends the hover of a button.
+            Cursor.Position = Centre(f._cmdKeys_3)
+            Fire(f, "tmrClick_Tick")
+            Assert.Equal(ColorTranslator.FromOle(KV_Yellow), f._cmdKeys_3.BackColor)
+            Cursor.Position = P3
+            Fire(f, "tmrClick_Tick")
+            Assert.Equal(SystemColors.Control, f._cmdKeys_3.BackColor)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeleteInTheMacroPanelStartsPNCMacroDeleteAndTheMacroLeavesTheList()
         SetValue("Settings", "MacroHide", False)
         Using f = Start("2", """First"",1", "3,0", """Second"",1", "6,0")

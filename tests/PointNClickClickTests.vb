@@ -113,6 +113,8 @@ Public Class PointNClickClickTests
             t.Events.Clear()
             Arm(f, f._cmdKeys_8)
             RestAt(f, a)
+            ' The right click reaches the display before the pointer moves on.
+            t.WaitFor(2)
             RestAt(f, b)
             Assert.Equal({"down Right 1 " & Pt(a), "up Right " & Pt(a), "down Left 1 " & Pt(b), "up Left " & Pt(b)}, t.WaitFor(4))
         End Using

@@ -41,14 +41,15 @@ Partial Public Class frmPointClick
     ''' <summary>
     ''' Replaces PNCMacro.cfg. The file holds a line with MacroCount, then each named MacroList
     ''' entry as a quoted name and click count followed by that many "key,code" lines, then the
-    ''' recordclick block.
+    ''' recordclick block. It is written to PNCMacro.tmp first, which then takes the place of
+    ''' PNCMacro.cfg, so a failure on the way leaves the saved macros as they were.
     ''' </summary>
     Public Sub SaveMacros()
         Dim ctl As Short
         Dim c As Short
         Dim fs As System.IO.FileStream = Nothing
         Try
-            fs = New System.IO.FileStream(PNCDataPath & "PNCMacro.cfg", System.IO.FileMode.Create, System.IO.FileAccess.Write)
+            fs = New System.IO.FileStream(PNCDataPath & "PNCMacro.tmp", System.IO.FileMode.Create, System.IO.FileAccess.Write)
             Dim sw As System.IO.StreamWriter
             sw = New System.IO.StreamWriter(fs)
             sw.WriteLine(MacroCount.ToString())
@@ -70,9 +71,12 @@ Partial Public Class frmPointClick
             Next c
             sw.Flush()
             fs.Close()
+            If System.IO.File.Exists(PNCDataPath & "PNCMacro.cfg") Then System.IO.File.Replace(PNCDataPath & "PNCMacro.tmp", PNCDataPath & "PNCMacro.cfg", Nothing) Else System.IO.File.Move(PNCDataPath & "PNCMacro.tmp", PNCDataPath & "PNCMacro.cfg")
         Catch ex As Exception
-            ' On any failure the stream is closed, and End then stops the whole application.
+            ' On any failure the stream is closed and the failure shown, and End then stops the
+            ' whole application before PNCMacro is started to name a recording that was not saved.
             If Not fs Is Nothing Then fs.Close()
+            MsgBox("PNCMacro.cfg not saved." & vbCrLf & ex.Message, vbOKOnly, Me.Text)
             End
         End Try
     End Sub
@@ -768,7 +772,8 @@ Partial Public Class frmPointClick
                     NoMacro = False
                 End If
             Else
-                Exit Function
+                ' Outside the macro panel and every control.
+                Return True
             End If
         End If
 

@@ -310,7 +310,7 @@ Partial Public Class frmPointClick
         If frmIcon.Visible = True Then GoTo chkfrmselect
         ' An icon within 10 px of the left edge gets one extra pixel of hit area on its left.
         ' Otherwise the extra pixel goes on its right.
-        If (pbMacro.Left < 10 And pt.X >= prcOld.Left - 1 And pt.X <= prcOld.Right) Or (pbMacro.Left > 10 And pt.X >= prcOld.Left And pt.X <= prcOld.Right + 1) Then
+        If (pbMacro.Left < 10 And pt.X >= prcOld.Left - 1 And pt.X <= prcOld.Right) Or (pbMacro.Left >= 10 And pt.X >= prcOld.Left And pt.X <= prcOld.Right + 1) Then
             If pt.Y >= prcOld.Top And pt.Y <= prcOld.Bottom Then
                 'We are in the picture box so display frmSelectMacro
                 If Playback = False And Recording = False Then frmSelectMacro.MakeVisible(True)

@@ -51,17 +51,17 @@ Friend Class frmSelectMacro
         If NoLocate Then Exit Sub
 		NoLocate = True
 		tmrAttach.Enabled = False
-        If (Me.Left = (frmcaller.Left + frmcaller.Width)) And (Me.Top + Me.Width - frmcaller.Top + frmcaller.Height) Then
+        If (Me.Left = (frmcaller.Left + frmcaller.Width)) And (Me.Top + Me.Height = frmcaller.Top + frmcaller.Height) Then
             NoLocate = False
             tmrAttach.Enabled = True
             Exit Sub
         End If
         CurrentMonitor = GetMonitorFromForm(frmcaller, 0)
         DesktopBottom = Monitors(CurrentMonitor).WorkingArea.Height
-        DesktopWidth = Monitors(CurrentMonitor).WorkingArea.Width
+        DesktopRight = Monitors(CurrentMonitor).WorkingArea.Right
         BoxTop = System.Windows.Forms.SystemInformation.CaptionHeight
 		' The panel stays on the side it is already on and flips only when it would leave the
-		' desktop, past the left edge (x < 0) or past DesktopWidth.
+		' desktop, past the left edge (x < 0) or past the right edge of the caller's monitor.
 		If ((Me.Left) < frmcaller.Left) Then
 			x = frmcaller.Left - Me.Width
 			If x < 0 Then
@@ -69,7 +69,7 @@ Friend Class frmSelectMacro
 			End If
 		Else
 			x = frmcaller.Left + frmcaller.Width
-			If x + Me.Width > DesktopWidth Then
+			If x + Me.Width > DesktopRight Then
 				x = frmcaller.Left - Me.Width
 			End If
 		End If
@@ -127,8 +127,8 @@ Friend Class frmSelectMacro
         If (cmdDelete.Left + cmdDelete.Width + VertScrollbarWidth + margin) > MaxLstWidth Then
             MaxLstWidth = cmdDelete.Left + cmdDelete.Width + VertScrollbarWidth + margin
         End If
-        ' Five macros of ItemHeight 16 give 80 + 33 + 12 = 125.
-        FormHeight = (lstMacro.ItemHeight * (MacroCount)) + (cmdRecord.Height) + (margin * 3)
+        ' Five macros of ItemHeight 16 give 80 + 33 + 12 = 125; a capped list keeps its cap.
+        FormHeight = ListHeight + (cmdRecord.Height) + (margin * 3)
         FormLeft = frmcaller.Left - MaxLstWidth
         If FormLeft < 0 Then FormLeft = frmcaller.Left + frmcaller.Width
         FormTopp = frmcaller.Top + frmcaller.Height - FormHeight

@@ -48,7 +48,7 @@ Module mLLKeyboard
   Private Const END_OF_DECLARATIONS As Boolean = True
 #Disable Warning CA2101 ' Specify marshaling for P/Invoke string arguments
   Declare Auto Function SetWindowsHookEx Lib "User32.dll" (ByVal idHook As Integer, ByVal HookProc As KeyboardHookDelegate, ByVal hInstance As IntPtr, ByVal wParam As Integer) As Integer
-  Declare Auto Function CallNextHookEx Lib "User32.dll" (ByVal idHook As Integer, ByVal nCode As Integer, ByVal wParam As IntPtr, ByVal lParam As KBDLLHOOKSTRUCT) As Integer
+  Declare Auto Function CallNextHookEx Lib "User32.dll" (ByVal idHook As Integer, ByVal nCode As Integer, ByVal wParam As IntPtr, ByRef lParam As KBDLLHOOKSTRUCT) As Integer
   Declare Auto Function UnhookWindowsHookEx Lib "User32.dll" (ByVal idHook As Integer) As Boolean
   Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Integer) As Short
 #Enable Warning CA2101 ' Specify marshaling for P/Invoke string arguments
@@ -61,10 +61,10 @@ Module mLLKeyboard
   <MarshalAs(UnmanagedType.FunctionPtr)>
   Dim keyboardcallback As KeyboardHookDelegate
   Public Function HookKeyboard(hWnd As Integer, hInstance As IntPtr) As Integer
-    'Set the callback to our local method
-    keyboardcallback = AddressOf KeyboardHookProc
     'If hSwitchMouse has already been set then don't bother setting it again
     If hSwitchMouse = 0 Then
+      'Set the callback to our local method; the installed hook keeps calling this one
+      keyboardcallback = AddressOf KeyboardHookProc
       hSwitchMouse = SetWindowsHookEx(WH_KEYBOARD_LL, keyboardcallback, Nothing, 0)
       If hSwitchMouse = 0 Then
         HookKeyboard = 0
