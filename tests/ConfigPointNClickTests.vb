@@ -333,14 +333,21 @@ Public Class ConfigPointNClickTests
         End Using
         Assert.Equal("2" & vbLf & """Demo"",-2" & vbLf & "3,0" & vbLf & "4,1" & vbLf & """Second"",1" & vbLf & "6,0" & vbLf,
                      IO.File.ReadAllText(PNCDataPath & "PNCMacro.cfg").Replace(vbCrLf, vbLf))
-        ' A file it cannot read (a name with a comma) is left as it is.
+        ' A file it cannot read (a name with a comma) is left as it is; read again once it is
+        ' mended, as the next opening of the dialog does, it is saved.
         Dim unreadable As String = "2" & vbLf & """Mail, reply"",1" & vbLf & "3,0" & vbLf & """Second"",1" & vbLf & "6,0" & vbLf
         IO.File.WriteAllText(PNCDataPath & "PNCMacro.cfg", unreadable)
         Using d As New frmMacroSelect
             d.Show()
+            d.SaveMacros()
+            Assert.Equal(unreadable, IO.File.ReadAllText(PNCDataPath & "PNCMacro.cfg"))
+            IO.File.WriteAllText(PNCDataPath & "PNCMacro.cfg", unreadable.Replace("Mail, reply", "Demo"))
+            CallPrivate(d, "LoadMacros")
+            d.lstSelectMacro.SetItemChecked(1, True)
             Fire(d, "cmdOk_Click")
         End Using
-        Assert.Equal(unreadable, IO.File.ReadAllText(PNCDataPath & "PNCMacro.cfg"))
+        Assert.Equal("2" & vbLf & """Demo"",1" & vbLf & "3,0" & vbLf & """Second"",-1" & vbLf & "6,0" & vbLf,
+                     IO.File.ReadAllText(PNCDataPath & "PNCMacro.cfg").Replace(vbCrLf, vbLf))
     End Sub
 
     <Fact>

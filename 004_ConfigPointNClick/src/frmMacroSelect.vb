@@ -78,6 +78,7 @@ Friend Class frmMacroSelect
 		
 		MacroCount = 0
         MaxList = 0
+        Unreadable = False
 
 		Try
 			
