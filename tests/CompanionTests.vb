@@ -59,7 +59,10 @@ Public Class CompanionTests
             Loop
             Dim running() As Process = Process.GetProcessesByName("PNCBreakTimer")
             Assert.Equal(1, running.Length)
-            ' A panel started while the break timer runs shows its box checked.
+            ' A panel started while the break timer runs shows its box checked. Its start clears the
+            ' shared flag and APLdir, so the first panel's own dock timer is stopped meanwhile; else
+            ' it would start a second break timer, from the tests' folder, that outlives the test.
+            f.tmrDockHide.Enabled = False
             g = Start()
             Assert.Equal(CheckState.Checked, g._chkShift_3.CheckState)
             f.DoShift(f._chkShift_3)
