@@ -19,6 +19,9 @@ Public Class MacroAndRemoteTests
         ' No dwell of a test may reach the exit button.
         SetValue("Settings", "EXIT", False)
         StopTimers = False
+        ' The panel's timers run while a test waits, so the pointer starts off the panel and its
+        ' macro list, not where the test before left it.
+        Cursor.Position = P3
         IO.Directory.CreateDirectory(Folder)
         For Each p As String In {"PNCMacro.exe", "ConfigPointNClick.exe"}
             IO.File.WriteAllText(Folder & p, "#!/bin/sh" & vbLf & "echo ""$@"" > ""$0.args""" & vbLf)
