@@ -57,7 +57,7 @@ Module PNCMacroMain
     Public Const sQuote As String = """"
     Public Const sSpace As String = " "
 
-    Public SendPNC As Integer
+    Public hRunningCopy As Integer
 
     Public APLdir As String
     Public rv As Integer
@@ -173,17 +173,17 @@ Module PNCMacroMain
     <STAThread()> _
     Public Sub Main()
         Dim PNCprocs() As Process
-        Dim SubKey As String
+        Dim versionText As String
         'make sure that App only runs once
         UWM_PNC = CInt(RegisterWindowMessage("UWM_PointNClick"))
 
         ' More than one process with this name means another copy is already running, and this one
         ' exits.
-        If UBound(Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)) > 0 Then 'we know that our Process is 
+        If UBound(Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)) > 0 Then
             PNCprocs = Process.GetProcessesByName("PNCMacro")
             If (Not PNCprocs Is Nothing) And PNCprocs.Length > 0 Then
-                SendPNC = CInt(PNCprocs(0).Handle)
-                If (SendPNC <> 0) Then End
+                hRunningCopy = CInt(PNCprocs(0).Handle)
+                If (hRunningCopy <> 0) Then End
             End If
         End If
 
@@ -196,10 +196,10 @@ Module PNCMacroMain
             APLdir = My.Application.Info.DirectoryPath
         End If
 
-        SubKey = Format(My.Application.Info.Version.Major, "#0") & "." & _
+        versionText = Format(My.Application.Info.Version.Major, "#0") & "." & _
             Format(My.Application.Info.Version.Minor, "#0") & "." & _
             Format(My.Application.Info.Version.Revision, "###0")
-        SetValue("Settings", "VersionM", SubKey)
+        SetValue("Settings", "VersionM", versionText)
         ' The saved position must be loaded before either dialog opens, because CenterForm uses it
         ' to pick the monitor.
         RegistryGet()
@@ -243,7 +243,7 @@ Module PNCMacroMain
         MacroCount = 0
         MaxList = 0
         Try
-            'first try to find the tool specified
+            ' Open the macro list.
             iFile = New System.IO.FileStream(PNCDataPath & "PNCMacro.cfg", System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim sr As New System.IO.StreamReader(iFile, System.Text.Encoding.Default, True)
 
@@ -273,7 +273,7 @@ Module PNCMacroMain
                     ' A negative count marks the macro held in IniMacro; "Login",-3 loads as count
                     ' 3 with IniMacro set to that index.
                     If MacroList(m).count < 0 Then
-                        MacroList(m).count = CShort(-MacroList(m).count)
+                        MacroList(m).count = -MacroList(m).count
                         IniMacro = m
                     End If
                     ' The upper bound is count, not count - 1, which leaves the spare slot.
@@ -338,7 +338,7 @@ Module PNCMacroMain
         Dim m, i, c As Short
         Dim iFile As System.IO.FileStream = Nothing
         Try
-            'first try to find the macros file
+            ' Write the list to PNCMacro.tmp first.
             iFile = New System.IO.FileStream(PNCDataPath & "PNCMacro.tmp", System.IO.FileMode.Create, System.IO.FileAccess.Write)
             Dim sw As New System.IO.StreamWriter(iFile)
 
@@ -350,7 +350,7 @@ Module PNCMacroMain
                     ' The count is negated for the IniMacro entry so LoadMacros can restore the
                     ' mark.
                     If IniMacro = m Then
-                        c = CShort(-c)
+                        c = -c
                     End If
                     sw.WriteLine(sQuote & MacroList(m).macroname & sQuote & "," + c.ToString)
                     For i = 0 To MacroList(m).count - 1
@@ -391,7 +391,7 @@ Module PNCMacroMain
         AMExist = True
         Dim iFile As System.IO.FileStream = Nothing
         Try
-            'first try to find the tool specified
+            ' Open the message file.
             iFile = New System.IO.FileStream(APLdir & "Messages.txt", System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim sr As New System.IO.StreamReader(iFile, System.Text.Encoding.Default, True)
             If iFile.Length = 0 Then
@@ -614,10 +614,10 @@ Module PNCMacroMain
         wdTop = ExDesktopTop()
 
         ' Val turns a missing or non-numeric value into 0.
-        KV_FormTop = CSng(Val(GetValue(S_POSITIONS, K_TOP, CStr(0))))
-        KV_FormLeft = CSng(Val(GetValue(S_POSITIONS, K_LEFTSIDE, CStr(0))))
-        KV_FormHeight = CSng(Val(GetValue(S_POSITIONS, K_HEIGHT, CStr(0))))
-        KV_FormWidth = CSng(Val(GetValue(S_POSITIONS, K_WIDTH, CStr(0))))
+        KV_FormTop = CSng(Val(GetValue(S_POSITIONS, K_TOP, "0")))
+        KV_FormLeft = CSng(Val(GetValue(S_POSITIONS, K_LEFTSIDE, "0")))
+        KV_FormHeight = CSng(Val(GetValue(S_POSITIONS, K_HEIGHT, "0")))
+        KV_FormWidth = CSng(Val(GetValue(S_POSITIONS, K_WIDTH, "0")))
 
         CurrentMonitor = GetMonitorFromPoint(CInt(KV_FormLeft), CInt(KV_FormTop), 0)
 
