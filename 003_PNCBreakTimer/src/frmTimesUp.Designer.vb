@@ -1,9 +1,9 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTimesUp
-#Region "Windozs Form Designer generated code "
+#Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
 		MyBase.New()
-		'This call is required by the Windozs Form Designer.
+		'This call is required by the Windows Form Designer.
         InitializeComponent()
 	End Sub
 	'Form overrides dispose to clean up the component list.
@@ -15,13 +15,13 @@ Partial Class frmTimesUp
         End If
         MyBase.Dispose(Disposing)
     End Sub
-	'Required by the Windozs Form Designer
+	'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 	Public WithEvents Configure As System.Windows.Forms.Button
 	Public WithEvents tmrUseTimer As System.Windows.Forms.Timer
 	Public WithEvents ResetUseTimer As System.Windows.Forms.Button
-	'NOTE: The following procedure is required by the Windozs Form Designer
-	'It can be modified using the Windozs Form Designer.
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()

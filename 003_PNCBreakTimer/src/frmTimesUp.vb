@@ -1,14 +1,12 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
-Imports WaveMain = PNCBreakTimer.WaveMain
 Imports System.Runtime.InteropServices.Marshal
 Friend Class frmTimesUp
     Inherits System.Windows.Forms.Form
     Const WM_LBUTTONUP As Integer = &H202   ' Left Button Up
     Const WM_RBUTTONUP As Integer = &H205   ' Right Button Up
     Public Const MinuteLength As Integer = 60000 'millisecond
-    Public a As System.Windows.Forms.Form = Me
     Dim Rv As Integer
     <STAThread()>
     Public Shared Sub Main()
@@ -17,18 +15,14 @@ Friend Class frmTimesUp
     End Sub
 
     Private Sub Configure_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Configure.Click
-        Dim shellString As String
-        Dim Process As Process
-
-        shellString = WaveMain.APLdir & "ConfigPointNClick.exe"
-        Process = System.Diagnostics.Process.Start(shellString)
+        Process.Start(WaveMain.APLdir & "ConfigPointNClick.exe")
         Application.DoEvents()
     End Sub
 
     Private Sub frmTimesUp_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
         'Get working area (screen minus taskbar)
-        Dim ScreenCenterX As Integer
-        Dim ScreenCenterY As Integer
+        Dim WorkAreaWidth As Integer
+        Dim WorkAreaHeight As Integer
 
         'Only run ONE copy
         If UBound(Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)) > 0 Then
@@ -71,14 +65,14 @@ Friend Class frmTimesUp
         TrayIcon.Visible = True
         TrayIcon.Text = "0:00"
 
-        'find the current screen and save its center
+        'find the current screen and the size of its working area
         CheckMonitors(Me, -1)
         CurrentMonitor = GetMonitorFromForm(Me, 0)
-        ScreenCenterX = Monitors(CurrentMonitor).WorkingArea.Width
-        ScreenCenterY = Monitors(CurrentMonitor).WorkingArea.Height
+        WorkAreaWidth = Monitors(CurrentMonitor).WorkingArea.Width
+        WorkAreaHeight = Monitors(CurrentMonitor).WorkingArea.Height
 
         'center the form
-        Me.SetBounds(CInt((ScreenCenterX - Me.Width) / 2), CInt((ScreenCenterY - Me.Height) / 2), 0, 0, System.Windows.Forms.BoundsSpecified.X Or System.Windows.Forms.BoundsSpecified.Y)
+        Me.SetBounds(CInt((WorkAreaWidth - Me.Width) / 2), CInt((WorkAreaHeight - Me.Height) / 2), 0, 0, System.Windows.Forms.BoundsSpecified.X Or System.Windows.Forms.BoundsSpecified.Y)
 
         'Start Timer
         SoundOn = 0
@@ -90,8 +84,8 @@ Friend Class frmTimesUp
         End Try
 
         ' Send message to PointNClick
-        Dim Process3 As Process() = Process.GetProcessesByName("PointNClick")
-        If (Not Process3 Is Nothing) And Process3.Length > 0 Then
+        Dim pncProcesses As Process() = Process.GetProcessesByName("PointNClick")
+        If (Not pncProcesses Is Nothing) And pncProcesses.Length > 0 Then
             hPNC = GetHandleByName("PointNClick", "Point-N-Click")
             If hPNC Then
                 Dim CDS As New COPYDATASTRUCT
@@ -252,14 +246,14 @@ Friend Class frmTimesUp
         If Kill_Flag = False Then
 
             ' Send message to PointNClick
-            Dim Process4 As Process() = Process.GetProcessesByName("PointNClick")
-            If (Not Process4 Is Nothing) And Process4.Length > 0 Then
+            Dim pncProcesses As Process() = Process.GetProcessesByName("PointNClick")
+            If (Not pncProcesses Is Nothing) And pncProcesses.Length > 0 Then
                 hPNC = GetHandleByName("PointNClick", "Point-N-Click")
                 If hPNC Then
                     Dim CDS As New COPYDATASTRUCT
                     CDS.dwData = UWM_PNC
                     CDS.cbData = 4
-                    CDS.lpData = 0&
+                    CDS.lpData = IntPtr.Zero
                     Dim ptrCDS As IntPtr = AllocHGlobal(SizeOf(CDS))
                     StructureToPtr(CDS, ptrCDS, False)
                     Rv = SendMessage(hPNC, WM_COPYDATA, Me.Handle, ptrCDS)
@@ -309,8 +303,7 @@ Friend Class frmTimesUp
             ' A bare UWM_PNC message is consumed here and never reaches the base handler.
             Case Is = UWM_PNC
             Case Is = WM_COPYDATA
-                Dim CDS As New COPYDATASTRUCT
-                CDS = DirectCast(PtrToStructure(uMsg.LParam, GetType(COPYDATASTRUCT)), COPYDATASTRUCT)
+                Dim CDS As COPYDATASTRUCT = DirectCast(PtrToStructure(uMsg.LParam, GetType(COPYDATASTRUCT)), COPYDATASTRUCT)
                 If CDS.dwData = UWM_PNC Then
                     ' cbData is used as a command code: 0 reloads the settings, and 2 shuts the
                     ' program down.

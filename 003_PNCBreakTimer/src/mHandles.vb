@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports WaveMain = PNCBreakTimer.WaveMain
 
 Module mHandles
     ' Gets the window handle of a process based upon the name of the process
@@ -107,7 +106,7 @@ Module mHandles
 
     ' Gets the window handle of a process based upon the name of the process
     ' and the name of the window.
-    Public Function GetHandleByName(ByVal name As String, ByVal rname As String) As IntPtr
+    Public Function GetHandleByName(ByVal name As String, ByVal windowTitle As String) As IntPtr
         GetHandleByName = IntPtr.Zero
 
         Dim processes As Process() = Process.GetProcessesByName(name)
@@ -120,12 +119,12 @@ Module mHandles
                 Exit Function
             End If
 
-            Dim dictWindows As System.Collections.IDictionary = GetOpenWindowsFromPID(processes(0).Id)
+            Dim windows As System.Collections.IDictionary = GetOpenWindowsFromPID(processes(0).Id)
 
-            For Each dictEntry As System.Collections.DictionaryEntry In dictWindows
+            For Each dictEntry As System.Collections.DictionaryEntry In windows
                 ' If several windows carry the same title, the last one listed wins, and
                 ' IntPtr.Zero means no match was found.
-                If dictEntry.Value.ToString = rname Then GetHandleByName = CType(dictEntry.Key, System.IntPtr)
+                If dictEntry.Value.ToString = windowTitle Then GetHandleByName = CType(dictEntry.Key, System.IntPtr)
             Next
 
         End If
