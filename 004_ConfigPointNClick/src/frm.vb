@@ -32,8 +32,8 @@ Class frm
                 newRAMB.BackgroundImage = RAMB(i).BackgroundImage
                 newRAMB.Left = RAMB(i).Left
                 newRAMB.Top = RAMB(i).Top
-                newRAMB.Height = 50
-                newRAMB.Width = 50
+                newRAMB.Height = RAMBHeight
+                newRAMB.Width = RAMBWidth
                 newRAMB.Hide()
                 RAMB(i) = newRAMB
                 Exit For

@@ -1,12 +1,9 @@
 Option Strict On
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Friend Class frmAbout
 	Inherits System.Windows.Forms.Form
 
     Private WebLink As String
-
-    Private Const END_OF_DECLARATIONS As Boolean = True
 
 #Region "Translation"
     Private Sub XltDesignConstants()
@@ -41,7 +38,6 @@ Friend Class frmAbout
 			.FileName = WebLink
 		End With
         System.Diagnostics.Process.Start(StartInfo)
-		StartInfo = Nothing
 	End Sub
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
 		' cmdOk is also the Accept and Cancel button, so Enter and Esc close the dialog too.

@@ -20,7 +20,6 @@ Partial Friend Class frmCnfgPointClick
     Private BackToRoot As String
     Private DesktopFromWin As String
     Private BackToWin As String
-    Const END_OF_DECLARATIONS As Boolean = True
 
     <DllImport("user32.dll", EntryPoint:="RegisterWindowMessage", CharSet:=CharSet.Auto)>
     Private Shared Function RegisterWindowMessage(ByVal lpString As String) As UInteger
@@ -226,25 +225,21 @@ Partial Friend Class frmCnfgPointClick
 
     Private Sub RegistryGet()
 
-        Dim iDistance As Integer
-        Dim iTop As Integer
-        Dim iDesktopBottom As Integer
-        Dim iDesktopRight As Integer
+        Dim iDesktopWidth As Integer
+        Dim iDesktopHeight As Integer
         Dim iDesktopLeft As Integer
         Dim iDesktopTop As Integer
 
-        ' iDistance holds the desktop width and iDesktopBottom its height, not edge coordinates.
-        ' The far edges below are therefore left + width and top + height.
-        iDistance = ExDesktopWidth()
-        iDesktopBottom = ExDesktopHeight()
+        iDesktopWidth = ExDesktopWidth()
+        iDesktopHeight = ExDesktopHeight()
         iDesktopLeft = ExDesktopLeft()
         iDesktopTop = ExDesktopTop()
 
 
-        KV_FontName = GetValue("Settings", "FontName", "MS Sans Serif")
-        KV_FontBold = XBool(GetValue("Settings", "FontBold", True))
-        KV_FontItalic = XBool(GetValue("Settings", "FontItalic", False))
-        KV_FontSize = CShort(GetValue("Settings", "FontSize", 12S))
+        KV_FontName = GetValue("Settings", "FontName", D_FONTNAME)
+        KV_FontBold = XBool(GetValue("Settings", "FontBold", D_FONTBOLD))
+        KV_FontItalic = XBool(GetValue("Settings", "FontItalic", D_FONTITALIC))
+        KV_FontSize = CShort(GetValue("Settings", "FontSize", D_FONTSIZE))
         KV_CMDKEY = Val(GetValue("Settings", "CMDKEY", -1))
         KV_CMDSHIFT = Val(GetValue("Settings", "CMDSHIFT", 0))
         KV_CMDREPEAT = Val(GetValue("Settings", "CMDREPEAT", -1))
@@ -256,8 +251,8 @@ Partial Friend Class frmCnfgPointClick
         KV_FormLeft = Val(GetValue("Positions", "FormLeft", 0))
         ' The height key name includes "2.11" and must match the name deleted in
         ' mnuOptionsSingleRow_Click.
-        KV_FormHeight = Val(GetValue("Positions", "FormHeight2.11", 0))
-        KV_FormWidth = Val(GetValue("Positions", "FormWidth", 0))
+        KV_FormHeight = Val(GetValue(S_POSITIONS, K_HEIGHT, 0))
+        KV_FormWidth = Val(GetValue(S_POSITIONS, K_WIDTH, 0))
 
         ' CByte raises an OverflowException for a stored value outside 0..255, and CShort does so
         ' outside -32768..32767. A bad registry entry therefore stops the read here.
@@ -272,7 +267,7 @@ Partial Friend Class frmCnfgPointClick
         KV_TrackerInterval = CShort(GetValue("Settings", "TrackerInterval", 100))
         ' Only an upper bound of 200 is enforced. Smaller values, including zero or negatives,
         ' pass unchanged.
-        If KV_TrackerInterval > 200 Then KV_TrackerInterval = 200
+        If KV_TrackerInterval > TrackerMax Then KV_TrackerInterval = TrackerMax
         KV_Sensitivity = CShort(GetValue("Settings", "SensitivityV2", -1))
         ' SensitivityV2 of -1 means it has never been saved. Then the older "Sensitivity" value is
         ' used if present, clamped to 1..30, and 3 is used otherwise. A stored SensitivityV2 is
@@ -339,8 +334,8 @@ Partial Friend Class frmCnfgPointClick
         KV_RAMB = False
 
         'LEFT
-        KV_LHgt = CShort(GetValue("RAMBSettings", "RAMBLHgt", 50S))
-        KV_LWid = CShort(GetValue("RAMBSettings", "RAMBLWid", 50S))
+        KV_LHgt = CShort(GetValue("RAMBSettings", "RAMBLHgt", RAMBHeight))
+        KV_LWid = CShort(GetValue("RAMBSettings", "RAMBLWid", RAMBWidth))
         KV_LT = CSng(GetValue("RAMBSettings", "RAMBLT", 0))
         KV_LL = CSng(GetValue("RAMBSettings", "RAMBLL", 0))
         ' Each remote area is pulled back onto the desktop, first against the left/top edge and
@@ -348,257 +343,257 @@ Partial Friend Class frmCnfgPointClick
         ' saved at 1900 gives 1920 - 50 = 1870. If an area is larger than the desktop, the second
         ' test runs last, so it ends up before the desktop's left or top edge.
         If KV_LL < iDesktopLeft Then KV_LL = iDesktopLeft
-        If KV_LL > iDistance + iDesktopLeft - KV_LWid Then
-            KV_LL = iDistance + iDesktopLeft - KV_LWid
+        If KV_LL > iDesktopWidth + iDesktopLeft - KV_LWid Then
+            KV_LL = iDesktopWidth + iDesktopLeft - KV_LWid
         End If
 
         If KV_LT < iDesktopTop Then KV_LT = iDesktopTop
-        If KV_LT > iDesktopBottom + iDesktopTop - KV_LHgt Then
-            KV_LT = iDesktopBottom + iDesktopTop - KV_LHgt
+        If KV_LT > iDesktopHeight + iDesktopTop - KV_LHgt Then
+            KV_LT = iDesktopHeight + iDesktopTop - KV_LHgt
         End If
         KV_LON = XBool(GetValue("RAMBSettings", "RAMBLON", False))
 
 
         'LEFT2
-        KV_L2Hgt = CShort(GetValue("RAMBSettings", "RAMBL2Hgt", 50S))
-        KV_L2Wid = CShort(GetValue("RAMBSettings", "RAMBL2Wid", 50S))
+        KV_L2Hgt = CShort(GetValue("RAMBSettings", "RAMBL2Hgt", RAMBHeight))
+        KV_L2Wid = CShort(GetValue("RAMBSettings", "RAMBL2Wid", RAMBWidth))
         KV_L2T = CSng(GetValue("RAMBSettings", "RAMBL2T", 0))
         KV_L2L = CSng(GetValue("RAMBSettings", "RAMBL2L", 0))
         If KV_L2L < iDesktopLeft Then KV_L2L = iDesktopLeft
-        If KV_L2L > iDistance + iDesktopLeft - KV_L2Wid Then
-            KV_L2L = iDistance + iDesktopLeft - KV_L2Wid
+        If KV_L2L > iDesktopWidth + iDesktopLeft - KV_L2Wid Then
+            KV_L2L = iDesktopWidth + iDesktopLeft - KV_L2Wid
         End If
         If KV_L2T < iDesktopTop Then KV_L2T = iDesktopTop
-        If KV_L2T > iDesktopBottom + iDesktopTop - KV_L2Hgt Then
-            KV_L2T = iDesktopBottom + iDesktopTop - KV_L2Hgt
+        If KV_L2T > iDesktopHeight + iDesktopTop - KV_L2Hgt Then
+            KV_L2T = iDesktopHeight + iDesktopTop - KV_L2Hgt
         End If
         KV_L2ON = XBool(GetValue("RAMBSettings", "RAMBL2ON", False))
 
         'LEFTDRAG
-        KV_LDHgt = CShort(GetValue("RAMBSettings", "RAMBLDHgt", 50S))
-        KV_LDWid = CShort(GetValue("RAMBSettings", "RAMBLDWid", 50S))
+        KV_LDHgt = CShort(GetValue("RAMBSettings", "RAMBLDHgt", RAMBHeight))
+        KV_LDWid = CShort(GetValue("RAMBSettings", "RAMBLDWid", RAMBWidth))
         KV_LDT = CSng(GetValue("RAMBSettings", "RAMBLDT", 0))
         KV_LDL = CSng(GetValue("RAMBSettings", "RAMBLDL", 0))
         If KV_LDL < iDesktopLeft Then KV_LDL = iDesktopLeft
-        If KV_LDL > iDistance + iDesktopLeft - KV_LDWid Then
-            KV_LDL = iDistance + iDesktopLeft - KV_LDWid
+        If KV_LDL > iDesktopWidth + iDesktopLeft - KV_LDWid Then
+            KV_LDL = iDesktopWidth + iDesktopLeft - KV_LDWid
         End If
         If KV_LDT < iDesktopTop Then KV_LDT = iDesktopTop
-        If KV_LDT > iDesktopBottom + iDesktopTop - KV_LDHgt Then
-            KV_LDT = iDesktopBottom + iDesktopTop - KV_LDHgt
+        If KV_LDT > iDesktopHeight + iDesktopTop - KV_LDHgt Then
+            KV_LDT = iDesktopHeight + iDesktopTop - KV_LDHgt
         End If
         KV_LDON = XBool(GetValue("RAMBSettings", "RAMBLDON", False))
 
         'RIGHT
-        KV_RHgt = CShort(GetValue("RAMBSettings", "RAMBRHgt", 50S))
-        KV_RWid = CShort(GetValue("RAMBSettings", "RAMBRWid", 50S))
+        KV_RHgt = CShort(GetValue("RAMBSettings", "RAMBRHgt", RAMBHeight))
+        KV_RWid = CShort(GetValue("RAMBSettings", "RAMBRWid", RAMBWidth))
         KV_RT = CSng(GetValue("RAMBSettings", "RAMBRT", 0))
         KV_RL = CSng(GetValue("RAMBSettings", "RAMBRL", 0))
         If KV_RL < iDesktopLeft Then KV_RL = iDesktopLeft
-        If KV_RL > iDistance + iDesktopLeft - KV_RWid Then
-            KV_RL = iDistance + iDesktopLeft - KV_RWid
+        If KV_RL > iDesktopWidth + iDesktopLeft - KV_RWid Then
+            KV_RL = iDesktopWidth + iDesktopLeft - KV_RWid
         End If
         If KV_RT < iDesktopTop Then KV_RT = iDesktopTop
-        If KV_RT > iDesktopBottom + iDesktopTop - KV_RHgt Then
-            KV_RT = iDesktopBottom + iDesktopTop - KV_RHgt
+        If KV_RT > iDesktopHeight + iDesktopTop - KV_RHgt Then
+            KV_RT = iDesktopHeight + iDesktopTop - KV_RHgt
         End If
-        KV_RON = XBool(GetValue("RAMBSettings", "RAMBRON", CStr(False)))
+        KV_RON = XBool(GetValue("RAMBSettings", "RAMBRON", False))
 
         'RIGHT2
-        KV_R2Hgt = CShort(GetValue("RAMBSettings", "RAMBR2Hgt", 50S))
-        KV_R2Wid = CShort(GetValue("RAMBSettings", "RAMBR2Wid", 50S))
+        KV_R2Hgt = CShort(GetValue("RAMBSettings", "RAMBR2Hgt", RAMBHeight))
+        KV_R2Wid = CShort(GetValue("RAMBSettings", "RAMBR2Wid", RAMBWidth))
         KV_R2T = CSng(GetValue("RAMBSettings", "RAMBR2T", 0))
         KV_R2L = CSng(GetValue("RAMBSettings", "RAMBR2L", 0))
         If KV_R2L < iDesktopLeft Then KV_R2L = iDesktopLeft
-        If KV_R2L > iDistance + iDesktopLeft - KV_R2Wid Then
-            KV_R2L = iDistance + iDesktopLeft - KV_R2Wid
+        If KV_R2L > iDesktopWidth + iDesktopLeft - KV_R2Wid Then
+            KV_R2L = iDesktopWidth + iDesktopLeft - KV_R2Wid
         End If
         If KV_R2T < iDesktopTop Then KV_R2T = iDesktopTop
-        If KV_R2T > iDesktopBottom + iDesktopTop - KV_R2Hgt Then
-            KV_R2T = iDesktopBottom + iDesktopTop - KV_R2Hgt
+        If KV_R2T > iDesktopHeight + iDesktopTop - KV_R2Hgt Then
+            KV_R2T = iDesktopHeight + iDesktopTop - KV_R2Hgt
         End If
         KV_R2ON = XBool(GetValue("RAMBSettings", "RAMBR2ON", False))
 
 
         'RIGHTDRAG
-        KV_RDHgt = CShort(GetValue("RAMBSettings", "RAMBRDHgt", 50S))
-        KV_RDWid = CShort(GetValue("RAMBSettings", "RAMBRDWid", 50S))
+        KV_RDHgt = CShort(GetValue("RAMBSettings", "RAMBRDHgt", RAMBHeight))
+        KV_RDWid = CShort(GetValue("RAMBSettings", "RAMBRDWid", RAMBWidth))
         KV_RDT = CSng(GetValue("RAMBSettings", "RAMBRDT", 0))
         KV_RDL = CSng(GetValue("RAMBSettings", "RAMBRDL", 0))
         If KV_RDL < iDesktopLeft Then KV_RDL = iDesktopLeft
-        If KV_RDL > iDistance + iDesktopLeft - KV_RDWid Then
-            KV_RDL = iDistance + iDesktopLeft - KV_RDWid
+        If KV_RDL > iDesktopWidth + iDesktopLeft - KV_RDWid Then
+            KV_RDL = iDesktopWidth + iDesktopLeft - KV_RDWid
         End If
         If KV_RDT < iDesktopTop Then KV_RDT = iDesktopTop
-        If KV_RDT > iDesktopBottom + iDesktopTop - KV_RDHgt Then
-            KV_RDT = iDesktopBottom + iDesktopTop - KV_RDHgt
+        If KV_RDT > iDesktopHeight + iDesktopTop - KV_RDHgt Then
+            KV_RDT = iDesktopHeight + iDesktopTop - KV_RDHgt
         End If
         KV_RDON = XBool(GetValue("RAMBSettings", "RAMBRDON", False))
 
 
         'RIGHTLEFT
-        KV_RLHgt = CShort(GetValue("RAMBSettings", "RAMBRLHgt", 50S))
-        KV_RLWid = CShort(GetValue("RAMBSettings", "RAMBRLWid", 50S))
+        KV_RLHgt = CShort(GetValue("RAMBSettings", "RAMBRLHgt", RAMBHeight))
+        KV_RLWid = CShort(GetValue("RAMBSettings", "RAMBRLWid", RAMBWidth))
         KV_RLT = CSng(GetValue("RAMBSettings", "RAMBRLT", 0))
         KV_RLL = CSng(GetValue("RAMBSettings", "RAMBRLL", 0))
         If KV_RLL < iDesktopLeft Then KV_RLL = iDesktopLeft
-        If KV_RLL > iDistance + iDesktopLeft - KV_RLWid Then
-            KV_RLL = iDistance + iDesktopLeft - KV_RLWid
+        If KV_RLL > iDesktopWidth + iDesktopLeft - KV_RLWid Then
+            KV_RLL = iDesktopWidth + iDesktopLeft - KV_RLWid
         End If
         If KV_RLT < iDesktopTop Then KV_RLT = iDesktopTop
-        If KV_RLT > iDesktopBottom + iDesktopTop - KV_RLHgt Then
-            KV_RLT = iDesktopBottom + iDesktopTop - KV_RLHgt
+        If KV_RLT > iDesktopHeight + iDesktopTop - KV_RLHgt Then
+            KV_RLT = iDesktopHeight + iDesktopTop - KV_RLHgt
         End If
         KV_RLON = XBool(GetValue("RAMBSettings", "RAMBRLON", False))
 
         'MIDDLE
-        KV_MHgt = CShort(GetValue("RAMBSettings", "RAMBMHgt", 50S))
-        KV_MWid = CShort(GetValue("RAMBSettings", "RAMBMWid", 50S))
+        KV_MHgt = CShort(GetValue("RAMBSettings", "RAMBMHgt", RAMBHeight))
+        KV_MWid = CShort(GetValue("RAMBSettings", "RAMBMWid", RAMBWidth))
         KV_MT = CSng(GetValue("RAMBSettings", "RAMBMT", 0))
         KV_ML = CSng(GetValue("RAMBSettings", "RAMBML", 0))
         If KV_ML < iDesktopLeft Then KV_ML = iDesktopLeft
-        If KV_ML > iDistance + iDesktopLeft - KV_MWid Then
-            KV_ML = iDistance + iDesktopLeft - KV_MWid
+        If KV_ML > iDesktopWidth + iDesktopLeft - KV_MWid Then
+            KV_ML = iDesktopWidth + iDesktopLeft - KV_MWid
         End If
         If KV_MT < iDesktopTop Then KV_MT = iDesktopTop
-        If KV_MT > iDesktopBottom + iDesktopTop - KV_MHgt Then
-            KV_MT = iDesktopBottom + iDesktopTop - KV_MHgt
+        If KV_MT > iDesktopHeight + iDesktopTop - KV_MHgt Then
+            KV_MT = iDesktopHeight + iDesktopTop - KV_MHgt
         End If
         KV_MON = XBool(GetValue("RAMBSettings", "RAMBMON", False))
 
         'MIDDLE2
-        KV_M2Hgt = CShort(GetValue("RAMBSettings", "RAMBM2Hgt", 50S))
-        KV_M2Wid = CShort(GetValue("RAMBSettings", "RAMBM2Wid", 50S))
+        KV_M2Hgt = CShort(GetValue("RAMBSettings", "RAMBM2Hgt", RAMBHeight))
+        KV_M2Wid = CShort(GetValue("RAMBSettings", "RAMBM2Wid", RAMBWidth))
         KV_M2T = CSng(GetValue("RAMBSettings", "RAMBM2T", 0))
         KV_M2L = CSng(GetValue("RAMBSettings", "RAMBM2L", 0))
         If KV_M2L < iDesktopLeft Then KV_M2L = iDesktopLeft
-        If KV_M2L > iDistance + iDesktopLeft - KV_M2Wid Then
-            KV_M2L = iDistance + iDesktopLeft - KV_M2Wid
+        If KV_M2L > iDesktopWidth + iDesktopLeft - KV_M2Wid Then
+            KV_M2L = iDesktopWidth + iDesktopLeft - KV_M2Wid
         End If
         If KV_M2T < iDesktopTop Then KV_M2T = iDesktopTop
-        If KV_M2T > iDesktopBottom + iDesktopTop - KV_M2Hgt Then
-            KV_M2T = iDesktopBottom + iDesktopTop - KV_M2Hgt
+        If KV_M2T > iDesktopHeight + iDesktopTop - KV_M2Hgt Then
+            KV_M2T = iDesktopHeight + iDesktopTop - KV_M2Hgt
         End If
         KV_M2ON = XBool(GetValue("RAMBSettings", "RAMBM2ON", False))
 
 
         'MIDDLEDRAG
-        KV_MDHgt = CShort(GetValue("RAMBSettings", "RAMBMDHgt", 50S))
-        KV_MDWid = CShort(GetValue("RAMBSettings", "RAMBMDWid", 50S))
+        KV_MDHgt = CShort(GetValue("RAMBSettings", "RAMBMDHgt", RAMBHeight))
+        KV_MDWid = CShort(GetValue("RAMBSettings", "RAMBMDWid", RAMBWidth))
         KV_MDT = CSng(GetValue("RAMBSettings", "RAMBMDT", 0))
         KV_MDL = CSng(GetValue("RAMBSettings", "RAMBMDL", 0))
         If KV_MDL < iDesktopLeft Then KV_MDL = iDesktopLeft
-        If KV_MDL > iDistance + iDesktopLeft - KV_MDWid Then
-            KV_MDL = iDistance + iDesktopLeft - KV_MDWid
+        If KV_MDL > iDesktopWidth + iDesktopLeft - KV_MDWid Then
+            KV_MDL = iDesktopWidth + iDesktopLeft - KV_MDWid
         End If
         If KV_MDT < iDesktopTop Then KV_MDT = iDesktopTop
-        If KV_MDT > iDesktopBottom + iDesktopTop - KV_MDHgt Then
-            KV_MDT = iDesktopBottom + iDesktopTop - KV_MDHgt
+        If KV_MDT > iDesktopHeight + iDesktopTop - KV_MDHgt Then
+            KV_MDT = iDesktopHeight + iDesktopTop - KV_MDHgt
         End If
         KV_MDON = XBool(GetValue("RAMBSettings", "RAMBMDON", False))
 
         'MOVE
-        KV_SHgt = CShort(GetValue("RAMBSettings", "RAMBSHgt", 50S))
-        KV_SWid = CShort(GetValue("RAMBSettings", "RAMBSWid", 50S))
+        KV_SHgt = CShort(GetValue("RAMBSettings", "RAMBSHgt", RAMBHeight))
+        KV_SWid = CShort(GetValue("RAMBSettings", "RAMBSWid", RAMBWidth))
         KV_ST = CSng(GetValue("RAMBSettings", "RAMBST", 0))
         KV_SL = CSng(GetValue("RAMBSettings", "RAMBSL", 0))
         If KV_SL < iDesktopLeft Then KV_SL = iDesktopLeft
-        If KV_SL > iDistance + iDesktopLeft - KV_SWid Then
-            KV_SL = iDistance + iDesktopLeft - KV_SWid
+        If KV_SL > iDesktopWidth + iDesktopLeft - KV_SWid Then
+            KV_SL = iDesktopWidth + iDesktopLeft - KV_SWid
         End If
         If KV_ST < iDesktopTop Then KV_ST = iDesktopTop
-        If KV_ST > iDesktopBottom + iDesktopTop - KV_SHgt Then
-            KV_ST = iDesktopBottom + iDesktopTop - KV_SHgt
+        If KV_ST > iDesktopHeight + iDesktopTop - KV_SHgt Then
+            KV_ST = iDesktopHeight + iDesktopTop - KV_SHgt
         End If
         KV_SON = XBool(GetValue("RAMBSettings", "RAMBSON", False))
 
         'ARROWS
-        KV_AHgt = CShort(GetValue("RAMBSettings", "RAMBAHgt", 50S))
-        KV_AWid = CShort(GetValue("RAMBSettings", "RAMBAWid", 50S))
+        KV_AHgt = CShort(GetValue("RAMBSettings", "RAMBAHgt", RAMBHeight))
+        KV_AWid = CShort(GetValue("RAMBSettings", "RAMBAWid", RAMBWidth))
         KV_AT = CSng(GetValue("RAMBSettings", "RAMBAT", 0))
         KV_AL = CSng(GetValue("RAMBSettings", "RAMBAL", 0))
         If KV_AL < iDesktopLeft Then KV_AL = iDesktopLeft
-        If KV_AL > iDistance + iDesktopLeft - KV_AWid Then
-            KV_AL = iDistance + iDesktopLeft - KV_AWid
+        If KV_AL > iDesktopWidth + iDesktopLeft - KV_AWid Then
+            KV_AL = iDesktopWidth + iDesktopLeft - KV_AWid
         End If
         If KV_AT < iDesktopTop Then KV_AT = iDesktopTop
-        If KV_AT > iDesktopBottom + iDesktopTop - KV_AHgt Then
-            KV_AT = iDesktopBottom + iDesktopTop - KV_AHgt
+        If KV_AT > iDesktopHeight + iDesktopTop - KV_AHgt Then
+            KV_AT = iDesktopHeight + iDesktopTop - KV_AHgt
         End If
         KV_AON = XBool(GetValue("RAMBSettings", "RAMBAON", False))
 
         'CONFIGURE
-        KV_CHgt = CShort(GetValue("RAMBSettings", "RAMBCHgt", 50S))
-        KV_CWid = CShort(GetValue("RAMBSettings", "RAMBCWid", 50S))
+        KV_CHgt = CShort(GetValue("RAMBSettings", "RAMBCHgt", RAMBHeight))
+        KV_CWid = CShort(GetValue("RAMBSettings", "RAMBCWid", RAMBWidth))
         KV_CT = CSng(GetValue("RAMBSettings", "RAMBCT", 0))
         KV_CL = CSng(GetValue("RAMBSettings", "RAMBCL", 0))
         If KV_CL < iDesktopLeft Then KV_CL = iDesktopLeft
-        If KV_CL > iDistance + iDesktopLeft - KV_CWid Then
-            KV_CL = iDistance + iDesktopLeft - KV_CWid
+        If KV_CL > iDesktopWidth + iDesktopLeft - KV_CWid Then
+            KV_CL = iDesktopWidth + iDesktopLeft - KV_CWid
         End If
         If KV_CT < iDesktopTop Then KV_CT = iDesktopTop
-        If KV_CT > iDesktopBottom + iDesktopTop - KV_CHgt Then
-            KV_CT = iDesktopBottom + iDesktopTop - KV_CHgt
+        If KV_CT > iDesktopHeight + iDesktopTop - KV_CHgt Then
+            KV_CT = iDesktopHeight + iDesktopTop - KV_CHgt
         End If
         KV_CON = XBool(GetValue("RAMBSettings", "RAMBCON", False))
 
         'RALT
-        KV_RFHgt = CShort(GetValue("RAMBSettings", "RAMBRFHgt", 50S))
-        KV_RFWid = CShort(GetValue("RAMBSettings", "RAMBRFWid", 50S))
+        KV_RFHgt = CShort(GetValue("RAMBSettings", "RAMBRFHgt", RAMBHeight))
+        KV_RFWid = CShort(GetValue("RAMBSettings", "RAMBRFWid", RAMBWidth))
         KV_RFT = CSng(GetValue("RAMBSettings", "RAMBRFT", 0))
         KV_RFL = CSng(GetValue("RAMBSettings", "RAMBRFL", 0))
         If KV_RFL < iDesktopLeft Then KV_RFL = iDesktopLeft
-        If KV_RFL > iDistance + iDesktopLeft - KV_RFWid Then
-            KV_RFL = iDistance + iDesktopLeft - KV_RFWid
+        If KV_RFL > iDesktopWidth + iDesktopLeft - KV_RFWid Then
+            KV_RFL = iDesktopWidth + iDesktopLeft - KV_RFWid
         End If
         If KV_RFT < iDesktopTop Then KV_RFT = iDesktopTop
-        If KV_RFT > iDesktopBottom + iDesktopTop - KV_RFHgt Then
-            KV_RFT = iDesktopBottom + iDesktopTop - KV_RFHgt
+        If KV_RFT > iDesktopHeight + iDesktopTop - KV_RFHgt Then
+            KV_RFT = iDesktopHeight + iDesktopTop - KV_RFHgt
         End If
         KV_RFON = XBool(GetValue("RAMBSettings", "RAMBRFON", False))
 
         'RMID 
-        KV_RMHgt = CShort(GetValue("RAMBSettings", "RAMBRMHgt", 50S))
-        KV_RMWid = CShort(GetValue("RAMBSettings", "RAMBRMWid", 50S))
+        KV_RMHgt = CShort(GetValue("RAMBSettings", "RAMBRMHgt", RAMBHeight))
+        KV_RMWid = CShort(GetValue("RAMBSettings", "RAMBRMWid", RAMBWidth))
         KV_RMT = CSng(GetValue("RAMBSettings", "RAMBRMT", 0))
         KV_RML = CSng(GetValue("RAMBSettings", "RAMBRML", 0))
         If KV_RML < iDesktopLeft Then KV_RML = iDesktopLeft
-        If KV_RML > iDistance + iDesktopLeft - KV_RMWid Then
-            KV_RML = iDistance + iDesktopLeft - KV_RMWid
+        If KV_RML > iDesktopWidth + iDesktopLeft - KV_RMWid Then
+            KV_RML = iDesktopWidth + iDesktopLeft - KV_RMWid
         End If
         If KV_RMT < iDesktopTop Then KV_RMT = iDesktopTop
-        If KV_RMT > iDesktopBottom + iDesktopTop - KV_RMHgt Then
-            KV_RMT = iDesktopBottom + iDesktopTop - KV_RMHgt
+        If KV_RMT > iDesktopHeight + iDesktopTop - KV_RMHgt Then
+            KV_RMT = iDesktopHeight + iDesktopTop - KV_RMHgt
         End If
         KV_RMON = XBool(GetValue("RAMBSettings", "RAMBRMON", False))
 
         'RNM
-        KV_RNMHgt = CShort(GetValue("RAMBSettings", "RAMBRNMHgt", 50S))
-        KV_RNMWid = CShort(GetValue("RAMBSettings", "RAMBRNMWid", 50S))
+        KV_RNMHgt = CShort(GetValue("RAMBSettings", "RAMBRNMHgt", RAMBHeight))
+        KV_RNMWid = CShort(GetValue("RAMBSettings", "RAMBRNMWid", RAMBWidth))
         KV_RNMT = CSng(GetValue("RAMBSettings", "RAMBRNMT", 0))
         KV_RNML = CSng(GetValue("RAMBSettings", "RAMBRNML", 0))
         If KV_RNML < iDesktopLeft Then KV_RNML = iDesktopLeft
-        If KV_RNML > iDistance + iDesktopLeft - KV_RNMWid Then
-            KV_RNML = iDistance + iDesktopLeft - KV_RNMWid
+        If KV_RNML > iDesktopWidth + iDesktopLeft - KV_RNMWid Then
+            KV_RNML = iDesktopWidth + iDesktopLeft - KV_RNMWid
         End If
         If KV_RNMT < iDesktopTop Then KV_RNMT = iDesktopTop
-        If KV_RNMT > iDesktopBottom + iDesktopTop - KV_RNMHgt Then
-            KV_RNMT = iDesktopBottom + iDesktopTop - KV_RNMHgt
+        If KV_RNMT > iDesktopHeight + iDesktopTop - KV_RNMHgt Then
+            KV_RNMT = iDesktopHeight + iDesktopTop - KV_RNMHgt
         End If
         KV_RNMON = XBool(GetValue("RAMBSettings", "RAMBRNMON", False))
 
         'EXIT
-        KV_XHgt = CShort(GetValue("RAMBSettings", "RAMBXHgt", 50S))
-        KV_XWid = CShort(GetValue("RAMBSettings", "RAMBXWid", 50S))
+        KV_XHgt = CShort(GetValue("RAMBSettings", "RAMBXHgt", RAMBHeight))
+        KV_XWid = CShort(GetValue("RAMBSettings", "RAMBXWid", RAMBWidth))
         KV_XT = CSng(GetValue("RAMBSettings", "RAMBXT", 0))
         KV_XL = CSng(GetValue("RAMBSettings", "RAMBXL", 0))
         If KV_XL < iDesktopLeft Then KV_XL = iDesktopLeft
-        If KV_XL > iDistance + iDesktopLeft - KV_XWid Then
-            KV_XL = iDistance + iDesktopLeft - KV_XWid
+        If KV_XL > iDesktopWidth + iDesktopLeft - KV_XWid Then
+            KV_XL = iDesktopWidth + iDesktopLeft - KV_XWid
         End If
         If KV_XT < iDesktopTop Then KV_XT = iDesktopTop
-        If KV_XT > iDesktopBottom + iDesktopTop - KV_XHgt Then
-            KV_XT = iDesktopBottom + iDesktopTop - KV_XHgt
+        If KV_XT > iDesktopHeight + iDesktopTop - KV_XHgt Then
+            KV_XT = iDesktopHeight + iDesktopTop - KV_XHgt
         End If
         KV_XON = XBool(GetValue("RAMBSettings", "RAMBXON", False))
 
@@ -708,7 +703,7 @@ Partial Friend Class frmCnfgPointClick
     ''' checks are set. The uninstall path exits before any baseline dialog opens.
     ''' </summary>
     Private Sub frmCnfgPointClick_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim Handl As Integer
+        Dim menuWidth As Integer
         Installer = False
         ' meHandle is kept because GoAway passes it as the sender of WM_COPYDATA.
         meHandle = Handle
@@ -801,13 +796,13 @@ Partial Friend Class frmCnfgPointClick
         ' The form is widened to fit all five top menus with their padding in one row. With the
         ' designer sizes 37 + 61 + 72 + 58 + 44 = 272, plus padding, against a client width of
         ' 312.
-        Handl = mnuFile.Width + mnuFile.Padding.Size.Width + _
+        menuWidth = mnuFile.Width + mnuFile.Padding.Size.Width + _
                 mnuOptions.Width + mnuOptions.Padding.Size.Width + _
                 mnuSelect.Width + mnuSelect.Padding.Size.Width + _
                 mnuMacros.Width + mnuMacros.Padding.Size.Width + _
                 mnuHelp.Width + mnuHelp.Padding.Size.Width
-        If Me.Width < Handl Then
-            Me.Width = Handl
+        If Me.Width < menuWidth Then
+            Me.Width = menuWidth
         End If
 
         OnTop(Me)
@@ -819,32 +814,29 @@ Partial Friend Class frmCnfgPointClick
     End Function
 
     Public Sub RegistryApply()
-        Dim iDistance As Integer
-        Dim iTop As Integer
-        Dim iDesktopBottom As Integer
-        Dim iDesktopRight As Integer
+        Dim iDesktopHeight As Integer
+        Dim iDesktopWidth As Integer
         Dim iDesktopLeft As Integer
         Dim iDesktopTop As Integer
         Dim formScreen As Windows.Forms.Screen
 
         ' The monitor is the one holding the saved top-left corner, so KV_FormLeft and KV_FormTop
-        ' must already have been read by RegistryGet. iDesktopRight and iDesktopBottom hold that
-        ' screen's width and height.
+        ' must already have been read by RegistryGet.
         formScreen = Windows.Forms.Screen.FromPoint(New Point(CInt(KV_FormLeft), CInt(KV_FormTop)))
         CurrentMonitor = MonitorNumber(formScreen.DeviceName)
 
         iDesktopLeft = formScreen.Bounds.X
         iDesktopTop = formScreen.Bounds.Y
-        iDesktopRight = formScreen.Bounds.Width
-        iDesktopBottom = formScreen.Bounds.Height
+        iDesktopWidth = formScreen.Bounds.Width
+        iDesktopHeight = formScreen.Bounds.Height
 
         If KV_FormLeft < iDesktopLeft Then KV_FormLeft = iDesktopLeft
-        If KV_FormLeft > (iDesktopLeft + iDesktopRight) - KV_FormWidth Then
-            KV_FormLeft = (iDesktopLeft + iDesktopRight) - KV_FormWidth
+        If KV_FormLeft > (iDesktopLeft + iDesktopWidth) - KV_FormWidth Then
+            KV_FormLeft = (iDesktopLeft + iDesktopWidth) - KV_FormWidth
         End If
         If KV_FormTop < iDesktopTop Then KV_FormTop = iDesktopTop
-        If KV_FormTop > (iDesktopTop + iDesktopBottom) - KV_FormHeight Then
-            KV_FormTop = (iDesktopTop + iDesktopBottom) - KV_FormHeight
+        If KV_FormTop > (iDesktopTop + iDesktopHeight) - KV_FormHeight Then
+            KV_FormTop = (iDesktopTop + iDesktopHeight) - KV_FormHeight
         End If
         ' The settings form is placed beside the saved position rather than on it. It goes to the
         ' left of that spot when it fits, otherwise to its right. Example: saved left 100 and
@@ -945,11 +937,11 @@ Partial Friend Class frmCnfgPointClick
         Dim pnc As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Point-N-Click\Positions", True)
 
         If pnc IsNot Nothing Then
-            pnc.DeleteValue("FormWidth", False)
+            pnc.DeleteValue(K_WIDTH, False)
             ' These are the same value names RegistryGet reads at FormWidth and FormHeight2.11.
             ' Deleting them makes the next read fall back to 0 for the form size. A value that
             ' does not exist yet is passed over.
-            pnc.DeleteValue("FormHeight2.11", False)
+            pnc.DeleteValue(K_HEIGHT, False)
             pnc.Close()
         End If
         RegistryPut()
@@ -1003,11 +995,11 @@ Partial Friend Class frmCnfgPointClick
 
             Try
                 Dim myWshShell As WshShell = New WshShell()
-                Dim sFullFile As IWshShortcut
+                Dim desktopShortcut As IWshShortcut
                 Dim desktopPath As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
-                sFullFile = CType(myWshShell.CreateShortcut(desktopPath & "\Point-N-ClickNET.lnk"), IWshShortcut)
-                sFullFile.TargetPath = Application.StartupPath & IO.Path.DirectorySeparatorChar & "PointNClick.exe"
-                sFullFile.Save()
+                desktopShortcut = CType(myWshShell.CreateShortcut(desktopPath & "\Point-N-ClickNET.lnk"), IWshShortcut)
+                desktopShortcut.TargetPath = Application.StartupPath & IO.Path.DirectorySeparatorChar & "PointNClick.exe"
+                desktopShortcut.Save()
                 mnuOptionsDesktop.Checked = True
             Catch ex As Exception
                 MessageBox.Show("Could not create desktop shortcut", "Error")

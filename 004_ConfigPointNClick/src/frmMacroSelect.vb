@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic
 Imports System.IO
 
 Friend Class frmMacroSelect
@@ -27,7 +26,7 @@ Friend Class frmMacroSelect
     ' Set when PNCMacro.cfg is there but cannot be read, so OK leaves the file as it is.
     Private Unreadable As Boolean
 
-	Public kill_Renamed As Boolean
+	Public HasClosed As Boolean
 	
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         Me.Close()
@@ -40,7 +39,7 @@ Friend Class frmMacroSelect
 
     Private Sub frmMacroSelect_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		XltDesignConstants()
-        kill_Renamed = False
+        HasClosed = False
         Application.DoEvents()
         LoadMacros()
         InList = False
@@ -63,7 +62,7 @@ Friend Class frmMacroSelect
     End Sub
 
     Private Sub frmMacroSelect_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        kill_Renamed = True
+        HasClosed = True
     End Sub
 	
 	Private Sub LoadMacros()
@@ -128,7 +127,7 @@ Friend Class frmMacroSelect
                     Next k
 					
                     ' Add returns the sorted position, not j, so the tick is set at that index.
-                    idx = lstSelectMacro.Items.Add((MacroList(j).macroname))
+                    idx = lstSelectMacro.Items.Add(MacroList(j).macroname)
                     lstSelectMacro.SetItemChecked(idx, ins)
                 Next j
 			Else

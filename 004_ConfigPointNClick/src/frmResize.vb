@@ -4,7 +4,6 @@ Class frmResize
 	Private oldHeight As Short
 	Private oldWidth As Short
 	Private noUpdate As Boolean
-	Private Const END_OF_DECLARATIONS As Boolean = True
 	
 	Private Sub XltDesignConstants()
 		lblInfo2.Text = XltTxt("Resize.Width", lblInfo2.Text)

@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 ''' <summary>
 ''' Dialog that shows one floating panel per checkbox, RAMB(0) to RAMB(23), and writes the checked
 ''' panels' bounds back into the KV_ settings on OK. Closing the dialog by any route closes every
@@ -30,14 +29,14 @@ Friend Class frmSelectRAMB
 
     ''' <summary>
     ''' Closes all 24 slots, so every RAMB entry from 0 to 23 must hold a form by then. An empty
-    ''' slot would fail the cast and close. KillRAMB is set first so it already reads True while the
+    ''' slot would throw at Close. KillRAMB is set first so it already reads True while the
     ''' panels close.
     ''' </summary>
     Private Sub UnloadRAMB()
         KillRAMB = True
         Dim loopIndex As Short
         For loopIndex = 0 To 23
-            CType(RAMB(loopIndex), Form).Close()
+            RAMB(loopIndex).Close()
         Next loopIndex
         OnTop(frmCnfgPointClick)
     End Sub
@@ -47,194 +46,194 @@ Friend Class frmSelectRAMB
     ''' </summary>
     Private Sub chkfunc_CheckStateChanged_0(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_0.CheckStateChanged
         If _chkfunc_0.CheckState = CheckState.Checked Then
-            CType(RAMB(0), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(0), Form).Show()
+            RAMB(0).Opacity = (hscTransparency.Value) / 255
+            RAMB(0).Show()
         Else
-            CType(RAMB(0), Form).Hide()
+            RAMB(0).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_1.CheckStateChanged
         If _chkfunc_1.CheckState = CheckState.Checked Then
-            CType(RAMB(1), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(1), Form).Show()
+            RAMB(1).Opacity = (hscTransparency.Value) / 255
+            RAMB(1).Show()
         Else
-            CType(RAMB(1), Form).Hide()
+            RAMB(1).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_2.CheckStateChanged
         If _chkfunc_2.CheckState = CheckState.Checked Then
-            CType(RAMB(2), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(2), Form).Show()
+            RAMB(2).Opacity = (hscTransparency.Value) / 255
+            RAMB(2).Show()
         Else
-            CType(RAMB(2), Form).Hide()
+            RAMB(2).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_3(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_3.CheckStateChanged
         If _chkfunc_3.CheckState = CheckState.Checked Then
-            CType(RAMB(3), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(3), Form).Show()
+            RAMB(3).Opacity = (hscTransparency.Value) / 255
+            RAMB(3).Show()
         Else
-            CType(RAMB(3), Form).Hide()
+            RAMB(3).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_4(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_4.CheckStateChanged
         If _chkfunc_4.CheckState = CheckState.Checked Then
-            CType(RAMB(4), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(4), Form).Show()
+            RAMB(4).Opacity = (hscTransparency.Value) / 255
+            RAMB(4).Show()
         Else
-            CType(RAMB(4), Form).Hide()
+            RAMB(4).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_5(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_5.CheckStateChanged
         If _chkfunc_5.CheckState = CheckState.Checked Then
-            CType(RAMB(5), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(5), Form).Show()
+            RAMB(5).Opacity = (hscTransparency.Value) / 255
+            RAMB(5).Show()
         Else
-            CType(RAMB(5), Form).Hide()
+            RAMB(5).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_6(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_6.CheckStateChanged
         If _chkfunc_6.CheckState = CheckState.Checked Then
-            CType(RAMB(6), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(6), Form).Show()
+            RAMB(6).Opacity = (hscTransparency.Value) / 255
+            RAMB(6).Show()
         Else
-            CType(RAMB(6), Form).Hide()
+            RAMB(6).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_7(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_7.CheckStateChanged
         If _chkfunc_7.CheckState = CheckState.Checked Then
-            CType(RAMB(7), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(7), Form).Show()
+            RAMB(7).Opacity = (hscTransparency.Value) / 255
+            RAMB(7).Show()
         Else
-            CType(RAMB(7), Form).Hide()
+            RAMB(7).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_8(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_8.CheckStateChanged
         If _chkfunc_8.CheckState = CheckState.Checked Then
-            CType(RAMB(8), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(8), Form).Show()
+            RAMB(8).Opacity = (hscTransparency.Value) / 255
+            RAMB(8).Show()
         Else
-            CType(RAMB(8), Form).Hide()
+            RAMB(8).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_9(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_9.CheckStateChanged
         If _chkfunc_9.CheckState = CheckState.Checked Then
-            CType(RAMB(9), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(9), Form).Show()
+            RAMB(9).Opacity = (hscTransparency.Value) / 255
+            RAMB(9).Show()
         Else
-            CType(RAMB(9), Form).Hide()
+            RAMB(9).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_10(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_10.CheckStateChanged
         If _chkfunc_10.CheckState = CheckState.Checked Then
-            CType(RAMB(10), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(10), Form).Show()
+            RAMB(10).Opacity = (hscTransparency.Value) / 255
+            RAMB(10).Show()
         Else
-            CType(RAMB(10), Form).Hide()
+            RAMB(10).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_11(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_11.CheckStateChanged
         If _chkfunc_11.CheckState = CheckState.Checked Then
-            CType(RAMB(11), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(11), Form).Show()
+            RAMB(11).Opacity = (hscTransparency.Value) / 255
+            RAMB(11).Show()
         Else
-            CType(RAMB(11), Form).Hide()
+            RAMB(11).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_12(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_12.CheckStateChanged
         If _chkfunc_12.CheckState = CheckState.Checked Then
-            CType(RAMB(12), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(12), Form).Show()
+            RAMB(12).Opacity = (hscTransparency.Value) / 255
+            RAMB(12).Show()
         Else
-            CType(RAMB(12), Form).Hide()
+            RAMB(12).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_13(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_13.CheckStateChanged
         If _chkfunc_13.CheckState = CheckState.Checked Then
-            CType(RAMB(13), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(13), Form).Show()
+            RAMB(13).Opacity = (hscTransparency.Value) / 255
+            RAMB(13).Show()
         Else
-            CType(RAMB(13), Form).Hide()
+            RAMB(13).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_14(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_14.CheckStateChanged
         If _chkfunc_14.CheckState = CheckState.Checked Then
-            CType(RAMB(14), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(14), Form).Show()
+            RAMB(14).Opacity = (hscTransparency.Value) / 255
+            RAMB(14).Show()
         Else
-            CType(RAMB(14), Form).Hide()
+            RAMB(14).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_15(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_15.CheckStateChanged
         If _chkfunc_15.CheckState = CheckState.Checked Then
-            CType(RAMB(15), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(15), Form).Show()
+            RAMB(15).Opacity = (hscTransparency.Value) / 255
+            RAMB(15).Show()
         Else
-            CType(RAMB(15), Form).Hide()
+            RAMB(15).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_16(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_16.CheckStateChanged
         If _chkfunc_16.CheckState = CheckState.Checked Then
-            CType(RAMB(16), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(16), Form).Show()
+            RAMB(16).Opacity = (hscTransparency.Value) / 255
+            RAMB(16).Show()
         Else
-            CType(RAMB(16), Form).Hide()
+            RAMB(16).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_17(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_17.CheckStateChanged
         If _chkfunc_17.CheckState = CheckState.Checked Then
-            CType(RAMB(17), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(17), Form).Show()
+            RAMB(17).Opacity = (hscTransparency.Value) / 255
+            RAMB(17).Show()
         Else
-            CType(RAMB(17), Form).Hide()
+            RAMB(17).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_18(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_18.CheckStateChanged
         If _chkfunc_18.CheckState = CheckState.Checked Then
-            CType(RAMB(18), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(18), Form).Show()
+            RAMB(18).Opacity = (hscTransparency.Value) / 255
+            RAMB(18).Show()
         Else
-            CType(RAMB(18), Form).Hide()
+            RAMB(18).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_19(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_19.CheckStateChanged
         If _chkfunc_19.CheckState = CheckState.Checked Then
-            CType(RAMB(19), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(19), Form).Show()
+            RAMB(19).Opacity = (hscTransparency.Value) / 255
+            RAMB(19).Show()
         Else
-            CType(RAMB(19), Form).Hide()
+            RAMB(19).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_20(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_20.CheckStateChanged
         If _chkfunc_20.CheckState = CheckState.Checked Then
-            CType(RAMB(20), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(20), Form).Show()
+            RAMB(20).Opacity = (hscTransparency.Value) / 255
+            RAMB(20).Show()
         Else
-            CType(RAMB(20), Form).Hide()
+            RAMB(20).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_21(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_21.CheckStateChanged
         If _chkfunc_21.CheckState = CheckState.Checked Then
-            CType(RAMB(21), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(21), Form).Show()
+            RAMB(21).Opacity = (hscTransparency.Value) / 255
+            RAMB(21).Show()
         Else
-            CType(RAMB(21), Form).Hide()
+            RAMB(21).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_22(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_22.CheckStateChanged
         If _chkfunc_22.CheckState = CheckState.Checked Then
-            CType(RAMB(22), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(22), Form).Show()
+            RAMB(22).Opacity = (hscTransparency.Value) / 255
+            RAMB(22).Show()
         Else
-            CType(RAMB(22), Form).Hide()
+            RAMB(22).Hide()
         End If
     End Sub
     Private Sub chkfunc_CheckStateChanged_23(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _chkfunc_23.CheckStateChanged
         If _chkfunc_23.CheckState = CheckState.Checked Then
-            CType(RAMB(23), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(23), Form).Show()
+            RAMB(23).Opacity = (hscTransparency.Value) / 255
+            RAMB(23).Show()
         Else
-            CType(RAMB(23), Form).Hide()
+            RAMB(23).Hide()
         End If
     End Sub
 
@@ -256,7 +255,7 @@ Friend Class frmSelectRAMB
             ' The ArrayList items are read late-bound, which Option Strict Off allows.
             If chkfunc.Item(K).CheckState = CheckState.Checked Then
                 ' Example: 255 gives 1.0, 128 gives about 0.50, 30 gives about 0.12.
-                CType(RAMB(K), Form).Opacity = (newScrollValue) / 255
+                RAMB(K).Opacity = (newScrollValue) / 255
             End If
         Next K
     End Sub
@@ -275,7 +274,7 @@ Friend Class frmSelectRAMB
         ' Must come before the SetKV calls, which read hscTransparency.Value for the opacity of
         ' panels shown during load. A stored value below the bar's Minimum of 30 makes this
         ' assignment throw.
-        hscTransparency.Value = CInt(KV_RAMBGHOST)
+        hscTransparency.Value = KV_RAMBGHOST
 
         ' chkfunc has to be complete before SetKV, which reads each checkbox's Image and sets its
         ' CheckState.
@@ -383,17 +382,17 @@ Friend Class frmSelectRAMB
         ' For an unchecked panel only the on flag is cleared. Its saved position and size stay as
         ' they were.
         If chkfunc.Item(Index).CheckState = CheckState.Checked Then
-            KV_wid = CShort(CType(RAMB(Index), Form).Width)
-            KV_hgt = CShort(CType(RAMB(Index), Form).Height)
+            KV_wid = CShort(RAMB(Index).Width)
+            KV_hgt = CShort(RAMB(Index).Height)
             KV_on = True
-            KV_l = CType(RAMB(Index), Form).Left
+            KV_l = RAMB(Index).Left
             ' Clamps the left edge into the desktop. Example: desktop left 0, width 1920 and panel
             ' width 100 give a left edge between 0 and 1820.
             If KV_l < ML Then KV_l = ML
             ' This test runs after the lower bound, so a panel wider than the desktop ends with
             ' its left edge before ML.
             If KV_l > (MW + ML - KV_wid) Then KV_l = MW + ML - KV_wid
-            KV_t = CType(RAMB(Index), Form).Top
+            KV_t = RAMB(Index).Top
             If KV_t < MT Then KV_t = MT
             If KV_t > (MH + MT - KV_hgt) Then KV_t = MH + MT - KV_hgt
         Else
@@ -418,23 +417,23 @@ Friend Class frmSelectRAMB
         ' CheckStateChanged handler acts on this new form.
         RAMB(Index) = New frm
         ' ImageLayout.None draws the checkbox image unscaled at the top left of the panel.
-        CType(RAMB(Index), Form).BackgroundImageLayout = ImageLayout.None
-        CType(RAMB(Index), Form).BackgroundImage = chkfunc.Item(Index).Image
-        CType(RAMB(Index), Form).Width = KV_wid
-        CType(RAMB(Index), Form).Height = KV_hgt
+        RAMB(Index).BackgroundImageLayout = ImageLayout.None
+        RAMB(Index).BackgroundImage = chkfunc.Item(Index).Image
+        RAMB(Index).Width = KV_wid
+        RAMB(Index).Height = KV_hgt
         ' Only X and Y are applied. The zero width and height are ignored, keeping the size set
         ' just above.
-        CType(RAMB(Index), Form).SetBounds(CInt(KV_l), CInt(KV_t), 0, 0, System.Windows.Forms.BoundsSpecified.X Or System.Windows.Forms.BoundsSpecified.Y)
+        RAMB(Index).SetBounds(CInt(KV_l), CInt(KV_t), 0, 0, System.Windows.Forms.BoundsSpecified.X Or System.Windows.Forms.BoundsSpecified.Y)
         If KV_on Then
             ' Changing CheckState here also fires that checkbox's CheckStateChanged handler, which
             ' shows or hides the same panel. The explicit Show or Hide covers the case where the
             ' state did not change.
             chkfunc.Item(Index).CheckState = System.Windows.Forms.CheckState.Checked
-            CType(RAMB(Index), Form).Opacity = (hscTransparency.Value) / 255
-            CType(RAMB(Index), Form).Show()
+            RAMB(Index).Opacity = (hscTransparency.Value) / 255
+            RAMB(Index).Show()
         Else
             chkfunc.Item(Index).CheckState = System.Windows.Forms.CheckState.Unchecked
-            CType(RAMB(Index), Form).Hide()
+            RAMB(Index).Hide()
         End If
     End Sub
 

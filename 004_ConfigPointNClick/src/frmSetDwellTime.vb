@@ -1,14 +1,9 @@
 Friend Class frmSetDwellTime
     Inherits System.Windows.Forms.Form
-    '**************************************************************************
-    'frmSetDwellTime.frm - Set DwellTime Form
-    '**************************************************************************
     '*** Program variables
     Dim DwellTime As Short
     Dim DwellTimeExit As Short
-    Const END_OF_DECLARATIONS As Boolean = True
 	
-	'+ XltDesignConstants hard codes text for design and translates text
 	'**************************************************************************
 	Private Sub XltDesignConstants()
 		lblInfo1.Text = XltTxt("Dwell.Info1", lblInfo1.Text)
@@ -92,29 +87,23 @@ Friend Class frmSetDwellTime
 	''' the range is 0.10 to 5.00 seconds.
 	''' </summary>
 	Private Sub hscDwellTime_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ScrollEventArgs) Handles hscDwellTime.Scroll
-		Dim NewScrollValue As Integer
 		' Arrow and page clicks are followed by an EndScroll carrying the final value, so only
 		' dragging and EndScroll are handled.
 		Select Case eventArgs.Type
 			Case System.Windows.Forms.ScrollEventType.ThumbTrack
-				NewScrollValue = eventArgs.NewValue
-				hscDwellTime_Change(NewScrollValue)
+				hscDwellTime_Change(eventArgs.NewValue)
 			Case System.Windows.Forms.ScrollEventType.EndScroll
-				NewScrollValue = eventArgs.NewValue
-				hscDwellTime_Change(NewScrollValue)
+				hscDwellTime_Change(eventArgs.NewValue)
 		End Select
     End Sub
 
 	
 	Private Sub hscDwellTimeexit_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ScrollEventArgs) Handles hscDwellTimeExit.Scroll
-		Dim NewScrollValue As Integer
 		Select Case eventArgs.Type
 			Case System.Windows.Forms.ScrollEventType.ThumbTrack
-				NewScrollValue = eventArgs.NewValue
-				hscDwellTimeexit_Change(NewScrollValue)
+				hscDwellTimeexit_Change(eventArgs.NewValue)
 			Case System.Windows.Forms.ScrollEventType.EndScroll
-				NewScrollValue = eventArgs.NewValue
-				hscDwellTimeexit_Change(NewScrollValue)
+				hscDwellTimeexit_Change(eventArgs.NewValue)
 		End Select
 	End Sub
 End Class

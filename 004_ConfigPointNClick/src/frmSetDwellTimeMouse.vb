@@ -1,6 +1,6 @@
 Partial Friend Class frmSetDwellTimeMouse
     Inherits System.Windows.Forms.Form
-	Private DwellTimeMouse As Long  'DataVal/1000 is seconds, DataVal is milliseconds
+	Private DwellTimeMouse As Long  ' milliseconds; / 1000 gives seconds
 	Private TRACKERINTERVAL As Short
 	Private AverageVelocity As Single
 	Private TestState As Short  '0=left button, 1=left to right,
@@ -10,19 +10,17 @@ Partial Friend Class frmSetDwellTimeMouse
 	'         5=center
 	'         999=finished
 	Private Modified As Boolean
-	Private Sensitivity_Twips As Integer
+	Private SensitivityPixels As Integer
 	Private TestRun As Boolean
 	Private LastX As Integer
 	Private LastY As Integer
 	Private Cent_X As Integer
 	Private Cent_Y As Integer
-	Private starttest As Boolean
 	Private vspeed As Single
 	Private hspeed As Single
 	Private dlspeed As Single
 	Private drspeed As Single
-	Private Interval As Long
-	Private Const END_OF_DECLARATIONS As Boolean = True
+	Private LegTime As Long
 
 	Private Sub XltDesignConstants()
         lblInfo1.Text = XltTxt("DwellMouse.Info1", lblInfo1.Text)
@@ -78,7 +76,7 @@ Partial Friend Class frmSetDwellTimeMouse
             Case 0 'Left button test
                 ' X and Y are relative to the button. Adding its Left and Top gives frame
                 ' coordinates, which are then compared with the target centre found by FindCenter.
-                If (Math.Abs(Cent_X - X - _DTarget_0.Left) > Sensitivity_Twips) Or (Math.Abs(Cent_Y - Y - _DTarget_0.Top) > Sensitivity_Twips) Then
+                If (Math.Abs(Cent_X - X - _DTarget_0.Left) > SensitivityPixels) Or (Math.Abs(Cent_Y - Y - _DTarget_0.Top) > SensitivityPixels) Then
                     inMove = False
                     Exit Sub
                 End If
@@ -95,15 +93,15 @@ Partial Friend Class frmSetDwellTimeMouse
                 LastX = X + _DTarget_0.Left
                 LastY = Y + _DTarget_0.Top
                 FindCenter(1, Cent_X, Cent_Y)
-                ' Interval counts elapsed ms in tmrTracker steps of 50, so each leg is timed to 50
+                ' LegTime counts elapsed ms in tmrTracker steps of 50, so each leg is timed to 50
                 ' ms resolution.
-                Interval = 0
+                LegTime = 0
                 tmrTracker.Enabled = True
             Case 1 'Left to right
                 inMove = False
                 Exit Sub
             Case 2 'Right to left
-                If (Math.Abs(Cent_X - X - _DTarget_0.Left) > Sensitivity_Twips) Or (Math.Abs(Cent_Y - Y - _DTarget_0.Top) > Sensitivity_Twips) Then
+                If (Math.Abs(Cent_X - X - _DTarget_0.Left) > SensitivityPixels) Or (Math.Abs(Cent_Y - Y - _DTarget_0.Top) > SensitivityPixels) Then
                     inMove = False
                     Exit Sub
                 End If
@@ -118,19 +116,19 @@ Partial Friend Class frmSetDwellTimeMouse
 
                 ' This is the horizontal speed in pixels per ms. For example, 450 px in 500 ms
                 ' gives 0.9.
-                hspeed = (Cent_X - LastX) / Interval
+                hspeed = (Cent_X - LastX) / LegTime
                 If (hspeed < 0) Then hspeed = -hspeed
                 TestState = 3
                 LastX = X + _DTarget_0.Left
                 LastY = Y + _DTarget_0.Top
                 FindCenter(1, Cent_X, Cent_Y)
-                Interval = 0
+                LegTime = 0
                 tmrTracker.Enabled = True
             Case 3 'top to bottom
                 inMove = False
                 Exit Sub
             Case 4 'bottom to top
-                If (Math.Abs(Cent_X - X - _DTarget_0.Left) > Sensitivity_Twips) Or (Math.Abs(Cent_Y - Y - _DTarget_0.Top) > Sensitivity_Twips) Then
+                If (Math.Abs(Cent_X - X - _DTarget_0.Left) > SensitivityPixels) Or (Math.Abs(Cent_Y - Y - _DTarget_0.Top) > SensitivityPixels) Then
                     inMove = False
                     Exit Sub
                 End If
@@ -144,7 +142,7 @@ Partial Friend Class frmSetDwellTimeMouse
                 LastX = X + _DTarget_0.Left
                 LastY = Y + _DTarget_0.Top
                 FindCenter(1, Cent_X, Cent_Y)
-                Interval = 0
+                LegTime = 0
                 tmrTracker.Enabled = True
             Case 5 'center
                 inMove = False
@@ -162,7 +160,7 @@ Partial Friend Class frmSetDwellTimeMouse
 
         Select Case TestState
             Case 0 'Left button test
-                If (Math.Abs(Cent_X - X - _DTarget_0.Left) > Sensitivity_Twips) Or (Math.Abs(Cent_Y - Y - _DTarget_0.Top) > Sensitivity_Twips) Then
+                If (Math.Abs(Cent_X - X - _DTarget_0.Left) > SensitivityPixels) Or (Math.Abs(Cent_Y - Y - _DTarget_0.Top) > SensitivityPixels) Then
                     inMove = False
                     Exit Sub
                 End If
@@ -178,10 +176,10 @@ Partial Friend Class frmSetDwellTimeMouse
                 LastX = X + _DTarget_0.Left
                 LastY = Y + _DTarget_0.Top
                 FindCenter(1, Cent_X, Cent_Y)
-                Interval = 0
+                LegTime = 0
                 tmrTracker.Enabled = True
             Case 1 'Left to right
-                If (Math.Abs(Cent_X - X - _DTarget_1.Left) > Sensitivity_Twips) Or (Math.Abs(Cent_Y - Y - _DTarget_1.Top) > Sensitivity_Twips) Then
+                If (Math.Abs(Cent_X - X - _DTarget_1.Left) > SensitivityPixels) Or (Math.Abs(Cent_Y - Y - _DTarget_1.Top) > SensitivityPixels) Then
                     inMove = False
                     Exit Sub
                 End If
@@ -196,19 +194,19 @@ Partial Friend Class frmSetDwellTimeMouse
 
                 ' This is the vertical speed of the leg that just finished, from the top-left
                 ' target down to the bottom-left one.
-                vspeed = (Cent_Y - LastY) / Interval
+                vspeed = (Cent_Y - LastY) / LegTime
                 If (vspeed < 0) Then vspeed = -vspeed
                 TestState = 2
                 LastX = X + _DTarget_1.Left
                 LastY = Y + _DTarget_1.Top
                 FindCenter(0, Cent_X, Cent_Y)
-                Interval = 0
+                LegTime = 0
                 tmrTracker.Enabled = True
             Case 2 'Right to left
                 inMove = False
                 Exit Sub
             Case 3 'top to bottom
-                If (Math.Abs(Cent_X - X - _DTarget_1.Left) > Sensitivity_Twips) Or (Math.Abs(Cent_Y - Y - _DTarget_1.Top) > Sensitivity_Twips) Then
+                If (Math.Abs(Cent_X - X - _DTarget_1.Left) > SensitivityPixels) Or (Math.Abs(Cent_Y - Y - _DTarget_1.Top) > SensitivityPixels) Then
                     inMove = False
                     Exit Sub
                 End If
@@ -216,7 +214,7 @@ Partial Friend Class frmSetDwellTimeMouse
                 Dim XD As Single = Cent_X - LastX
                 Dim YD As Single = Cent_Y - LastY
                 ' This is the straight-line speed along the diagonal leg.
-                dlspeed = (Math.Sqrt(XD * XD + YD * YD)) / Interval
+                dlspeed = (Math.Sqrt(XD * XD + YD * YD)) / LegTime
                 _DTarget_1.Visible = False
                 _DTarget_0.Left = 488
                 _DTarget_0.Top = 6
@@ -225,7 +223,7 @@ Partial Friend Class frmSetDwellTimeMouse
 
                 System.Windows.Forms.Application.DoEvents()
                 TestState = 4
-                Interval = 0
+                LegTime = 0
                 LastX = X + _DTarget_1.Left
                 LastY = Y + _DTarget_1.Top
                 FindCenter(0, Cent_X, Cent_Y)
@@ -234,7 +232,7 @@ Partial Friend Class frmSetDwellTimeMouse
                 inMove = False
                 Exit Sub
             Case 5 'center
-                If (Math.Abs(Cent_X - X - _DTarget_1.Left) > Sensitivity_Twips) Or (Math.Abs(Cent_Y - Y - _DTarget_1.Top) > Sensitivity_Twips) Then
+                If (Math.Abs(Cent_X - X - _DTarget_1.Left) > SensitivityPixels) Or (Math.Abs(Cent_Y - Y - _DTarget_1.Top) > SensitivityPixels) Then
                     inMove = False
                     Exit Sub
                 End If
@@ -244,7 +242,7 @@ Partial Friend Class frmSetDwellTimeMouse
 
                 Dim XD As Single = LastX - Cent_X
                 Dim YD As Single = LastY - Cent_Y
-                drspeed = (Math.Sqrt(XD * XD + YD * YD)) / Interval
+                drspeed = (Math.Sqrt(XD * XD + YD * YD)) / LegTime
                 TestState = 999
                 System.Windows.Forms.Application.DoEvents()
                 TestRun = True
@@ -291,15 +289,15 @@ Partial Friend Class frmSetDwellTimeMouse
 		AverageVelocity = KV_AverageVelocity
 
 		' This expression always equals KV_Sensitivity.
-		Sensitivity_Twips = (KV_Sensitivity + KV_Sensitivity) / 2
+		SensitivityPixels = (KV_Sensitivity + KV_Sensitivity) / 2
 
 		' Bit 1 of KV_BaselineFlags makes the slider limits follow the stored velocity.
-		If ((KV_BaselineFlags And 1) <> 0) Then
-			TRACKERINTERVAL = Sensitivity_Twips / AverageVelocity * 2
-			If (TRACKERINTERVAL > 200) Then TRACKERINTERVAL = 200
-			If (TRACKERINTERVAL < 5) Then TRACKERINTERVAL = 5
+		If ((KV_BaselineFlags And BASELINE_Sensitivity) <> 0) Then
+			TRACKERINTERVAL = SensitivityPixels / AverageVelocity * TrackerMultiplier
+			If (TRACKERINTERVAL > TrackerMax) Then TRACKERINTERVAL = TrackerMax
+			If (TRACKERINTERVAL < TrackerMin) Then TRACKERINTERVAL = TrackerMin
 
-			hscDwellTimeMouse.Minimum = (TRACKERINTERVAL * 1.25)
+			hscDwellTimeMouse.Minimum = (TRACKERINTERVAL * DwellMinMultiplier)
 			If (KV_DwellTimeMouse < hscDwellTimeMouse.Minimum) Then
 				' When the stored dwell is below the computed minimum, the minimum is lowered to
 				' it. This lets the Value assignment below succeed, because setting a Value under
@@ -310,7 +308,7 @@ Partial Friend Class frmSetDwellTimeMouse
 		End If
 
 		' Bit 2 enables the slider. FormClosed sets it once a test has finished.
-		hscDwellTimeMouse.Enabled = ((KV_BaselineFlags And 2) <> 0)
+		hscDwellTimeMouse.Enabled = ((KV_BaselineFlags And BASELINE_AutoMouseDelay) <> 0)
 
 		DwellTimeMouse = KV_DwellTimeMouse
 		hscDwellTimeMouse.Value = DwellTimeMouse
@@ -326,7 +324,7 @@ Partial Friend Class frmSetDwellTimeMouse
     Private Sub frmSetDwellTimeMouse_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The flag is set after any completed test, even when the dialog is cancelled.
         If (TestRun) Then
-			KV_BaselineFlags = KV_BaselineFlags Or 2
+			KV_BaselineFlags = KV_BaselineFlags Or BASELINE_AutoMouseDelay
 		End If
 		tmrTracker.Enabled = False
 	End Sub
@@ -346,18 +344,17 @@ Partial Friend Class frmSetDwellTimeMouse
 		hspeed = 0
 		dlspeed = 0
 		drspeed = 0
-		Interval = 0
+		LegTime = 0
 		' The timer stays off here. Timing starts only once the first target is reached.
 		FindCenter(0, Cent_X, Cent_Y)
         Application.DoEvents()
-        Exit Sub
 	End Sub
 
     Private Sub tmrTracker_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrTracker.Tick
         Try
-            Interval = Interval + tmrTracker.Interval
+            LegTime = LegTime + tmrTracker.Interval
         Catch ex As Exception
-            Interval = 0
+            LegTime = 0
 
 
         End Try
@@ -365,18 +362,18 @@ Partial Friend Class frmSetDwellTimeMouse
     End Sub
 
 	Private Sub CalculateDwell()
-		' Sensitivity_Twips is divided by a speed in pixels per ms, then doubled and clamped to
+		' SensitivityPixels is divided by a speed in pixels per ms, then doubled and clamped to
 		' 5..200. For example, 10 / 0.5 * 2 = 40.
-		TRACKERINTERVAL = Sensitivity_Twips / AverageVelocity * 2
-		If (TRACKERINTERVAL > 200) Then TRACKERINTERVAL = 200
-		If (TRACKERINTERVAL < 5) Then TRACKERINTERVAL = 5
+		TRACKERINTERVAL = SensitivityPixels / AverageVelocity * TrackerMultiplier
+		If (TRACKERINTERVAL > TrackerMax) Then TRACKERINTERVAL = TrackerMax
+		If (TRACKERINTERVAL < TrackerMin) Then TRACKERINTERVAL = TrackerMin
 
 		' The slider minimum is 1.25 times the tracker interval. For example, 40 gives 50, and 5
 		' gives CInt(6.25) = 6.
-		hscDwellTimeMouse.Minimum = CInt(TRACKERINTERVAL * 1.25)
+		hscDwellTimeMouse.Minimum = CInt(TRACKERINTERVAL * DwellMinMultiplier)
 		' The dwell is recomputed only while Modified is False. A slider move or Cancel sets
 		' Modified, so the user's value is kept and only the minimum and the clamps are applied.
-		If (Not Modified) Then DwellTimeMouse = Int(100 * Sensitivity_Twips / AverageVelocity)
+		If (Not Modified) Then DwellTimeMouse = Int(DwellMultiplier * SensitivityPixels / AverageVelocity)
 		If (DwellTimeMouse < hscDwellTimeMouse.Minimum) Then DwellTimeMouse = hscDwellTimeMouse.Minimum
 		' Scroll bars only reach Maximum - LargeChange + 1, so the dwell is capped there: 5249 -
 		' 250 + 1 = 5000 ms. This cap keeps the CShort in cmdOk_Click in range.

@@ -2,24 +2,6 @@ Option Strict Off
 Option Explicit On
 Friend Class frmSetSensitivity
 	Inherits System.Windows.Forms.Form
-	'*********************************************************************************
-	'*  NAME: SetMouseSensitivity.frm
-	'*
-	'*       ABSTRACT: This form is used to set the mouse sensitivity.
-	'*
-	'*
-	'*********************************************************************************
-	'
-	'**********************  GLOBAL CONSTANTS  ***************************************
-	'
-	'*  These constant variables are only published for ease of use in the code
-	'   A change made here will not propogate to Public Variables unless made there
-	'   as well.
-	
-	Private Structure POINTAPI
-		Dim X As Integer
-		Dim Y As Integer
-	End Structure
 	
 	Private Const MAX_REPEAT As Short = 5
 	
@@ -32,24 +14,9 @@ Friend Class frmSetSensitivity
 	
 	'****************************************************************************************
 	
-	Private Const OCR_NORMAL As Short = 32512
-	
-	' Standard arrow:
-	
-	Private Const IDC_ARROW As Short = 32512
-	
 	Private Const TRACKERINTERVAL As Short = 20
 	
 	'*************************************************************************************
-	
-	Private Const SensitivityFlag As Short = 1
-	
-	Private Const VelocityFlag As Short = 2
-	
-	'**************************************************************************************
-	'* These variable are local to this form only.  Hence, they are not global
-	'*
-	'***************************************************************************************
 	
 	'the flag that indicates whether or not we have run the sensitivity test...
 	'False means all we know is that the user sets it
@@ -62,16 +29,9 @@ Friend Class frmSetSensitivity
 	Private maxx As Integer
 	Private maxy As Integer
 	
-	Private CurX As Integer
-	Private CurY As Integer
 	Private starttest As Boolean
-	Private err_Renamed As Integer
 	Private Sensitivity As Short
 	Private RepeatCount As Short
-	
-	Private errnum As Integer
-	
-	Private Const END_OF_DECLARATIONS As Boolean = True
 	
 	'****************************************************************************************
 	
@@ -92,12 +52,12 @@ Friend Class frmSetSensitivity
 		'recalculate the new tracking interval in case capture velocity is changed.
 		'This interval in milliseconds
 		
-		KV_TrackerInterval = CShort((Sensitivity + Sensitivity) / 2 / KV_AverageVelocity * 2)
+		KV_TrackerInterval = CShort((Sensitivity + Sensitivity) / 2 / KV_AverageVelocity * TrackerMultiplier)
 		' The interval works out to 2 * Sensitivity / KV_AverageVelocity. For example, a
 		' sensitivity of 30 and a velocity of 3 give 20 ms, which is then clamped to the range 5
 		' to 200.
-		If KV_TrackerInterval > 200 Then KV_TrackerInterval = 200
-		If KV_TrackerInterval < 5 Then KV_TrackerInterval = 5
+		If KV_TrackerInterval > TrackerMax Then KV_TrackerInterval = TrackerMax
+		If KV_TrackerInterval < TrackerMin Then KV_TrackerInterval = TrackerMin
 		
 		Me.Close()
 	End Sub
@@ -123,7 +83,7 @@ Friend Class frmSetSensitivity
         XltDesignConstants()
 		
 		' With Option Strict Off, a nonzero And result counts as True.
-		If KV_BaselineFlags And SensitivityFlag Then
+		If KV_BaselineFlags And BASELINE_Sensitivity Then
 			hscSensitivity.Enabled = True
 		Else
 			hscSensitivity.Enabled = False
@@ -132,7 +92,7 @@ Friend Class frmSetSensitivity
 		Sensitivity = KV_Sensitivity
 		' Value must lie within the designer range of 1 to 109 here, so KV_Sensitivity must
 		' already be in that range when the form loads.
-		hscSensitivity.Value = CInt(Sensitivity)
+		hscSensitivity.Value = Sensitivity
 		TestRun = False
 		
 		
@@ -161,7 +121,7 @@ Friend Class frmSetSensitivity
 		
 		' The flag is only ever added, never removed, so the slider stays enabled on later opens
 		' once a test has run.
-		If TestRun Then KV_BaselineFlags = KV_BaselineFlags Or SensitivityFlag
+		If TestRun Then KV_BaselineFlags = KV_BaselineFlags Or BASELINE_Sensitivity
 		
 		'disable the tracker...
 		tmrTracker.Enabled = False
@@ -245,7 +205,7 @@ Friend Class frmSetSensitivity
 			If Sensitivity = 0 Then Sensitivity = 1
 			If Sensitivity > MAX_SENSITIVITY Then Sensitivity = MAX_SENSITIVITY
 			
-			hscSensitivity.Value = CInt(Sensitivity)
+			hscSensitivity.Value = Sensitivity
 			
 			'set flag...
 			hscSensitivity.Enabled = True
@@ -303,11 +263,11 @@ Friend Class frmSetSensitivity
 		'let windows do something...
 		Application.DoEvents()
 		
-		Dim lmousex As Integer
-		Dim lmousey As Integer
+		Dim mouseX As Integer
+		Dim mouseY As Integer
 		
-		lmousex = MousePos.X
-		lmousey = MousePos.Y
+		mouseX = MousePos.X
+		mouseY = MousePos.Y
 		
 		'figure out what to do...
 		If minx = -999999 Then
@@ -334,15 +294,14 @@ Friend Class frmSetSensitivity
 			
 			'First time through here.  Disable the hover timer and set the mins and such...
 			
-			minx = lmousex
-			maxx = lmousex
-			miny = lmousey
-			maxy = lmousey
+			minx = mouseX
+			maxx = mouseX
+			miny = mouseY
+			maxy = mouseY
 			
 			'stop the timer...
 			tmrHover.Enabled = False
 			'reset it...
-			tmrHover.Enabled = True
 			tmrHover.Enabled = True
 			
 			'start the tracking timer
@@ -356,7 +315,7 @@ Friend Class frmSetSensitivity
 		'This handles it...
 		
 		'has the mouse moved since the last window?
-		If Math.Abs(lmousex - minx) > MAX_MOVEMENT Or Math.Abs(lmousey - miny) > MAX_MOVEMENT Or Math.Abs(lmousex - maxx) > MAX_MOVEMENT Or Math.Abs(lmousey - maxy) > MAX_MOVEMENT Then
+		If Math.Abs(mouseX - minx) > MAX_MOVEMENT Or Math.Abs(mouseY - miny) > MAX_MOVEMENT Or Math.Abs(mouseX - maxx) > MAX_MOVEMENT Or Math.Abs(mouseY - maxy) > MAX_MOVEMENT Then
 			'the mouse moved - if this happens much we'll want to slow the user down...
 			'set the target's mousepointer to default shape
 			Target.Cursor = System.Windows.Forms.Cursors.Default
@@ -393,10 +352,10 @@ Friend Class frmSetSensitivity
 			'set the target's mousepointer to the TimeOutPointer
 			Target.Cursor = New System.Windows.Forms.Cursor(APLdir & "move.cur")
 			
-			If lmousex < minx Then minx = lmousex
-			If lmousey < miny Then miny = lmousey
-			If lmousex > maxx Then maxx = lmousex
-			If lmousey > maxy Then maxy = lmousey
+			If mouseX < minx Then minx = mouseX
+			If mouseY < miny Then miny = mouseY
+			If mouseX > maxx Then maxx = mouseX
+			If mouseY > maxy Then maxy = mouseY
 		End If
 		
 		'let windows do something...

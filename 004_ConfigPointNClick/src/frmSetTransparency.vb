@@ -24,7 +24,7 @@ Friend Class frmSetTransparency
         XltDesignConstants()
         CenterForm(Me)
         ' As in frmSelectRAMB, the bar runs from 30 to 255 (Maximum 284 minus LargeChange 30 plus 1).
-        hscTransparency.Value = CInt(KV_GHOST)
+        hscTransparency.Value = KV_GHOST
         frmForeground.Show()
         frmForeground.SetBounds(Right + 5, Top, 0, 0, BoundsSpecified.Location)
         hscTransparency_Change(hscTransparency.Value)

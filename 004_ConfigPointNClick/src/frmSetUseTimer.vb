@@ -5,7 +5,6 @@ Friend Class frmSetUseTimer
     Inherits System.Windows.Forms.Form
     Private UseTime As Short
     Private UseTimeReset As Short
-    Private Const END_OF_DECLARATIONS As Boolean = True
 
     Private Sub XltDesignConstants()
         ' Translate constant strings on Design form
@@ -55,7 +54,7 @@ Friend Class frmSetUseTimer
         ' ShowUseTime is called at the end.
         hscUseTime.Value = UseTime
         hscUseTimeReset.Value = UseTimeReset
-        Dim cmdShow As Integer
+        Dim breakTimerHandle As Integer
         Dim DisplayWidthPixels As Integer
         Dim DisplayHeightPixels As Integer
         Dim DisplayLeftPixels As Integer
@@ -73,10 +72,10 @@ Friend Class frmSetUseTimer
         ProcList = Diagnostics.Process.GetProcessesByName("PNCBreakTimer")
         ' Only the first process with that name is checked; a zero handle falls back to centring.
         If (ProcList IsNot Nothing) And (ProcList.Length > 0) Then
-            cmdShow = CInt(ProcList(0).Handle)
+            breakTimerHandle = CInt(ProcList(0).Handle)
             ' Y is 20 below the working-area top. X example: left 0, width 1920, form 304 wide
             ' gives 0 + (1920 - 304) / 2 = 808.
-            If (cmdShow <> 0) Then
+            If (breakTimerHandle <> 0) Then
                 ' Place at top of screen
                 Me.SetBounds(DisplayLeftPixels + (DisplayWidthPixels - Me.Width) / 2, DisplayTopPixels + 20, 0, 0, Windows.Forms.BoundsSpecified.X Or Windows.Forms.BoundsSpecified.Y)
             Else

@@ -66,7 +66,7 @@ Friend Class frmTaskList
     End Sub
 
     Private Sub cmdRefresh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRefresh.Click
-        pGetTasks()
+        GetTasks()
     End Sub
 
     Private Sub cmdRemove_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRemove.Click
@@ -100,11 +100,11 @@ Friend Class frmTaskList
             ExcludeList(ExcludeCount) = KV_File(ExcludeCount)
             lstExclude.Items.Add(ExcludeList(ExcludeCount))
         Next ExcludeCount
-        pGetTasks()
+        GetTasks()
         Call CenterForm(Me)
     End Sub
 
-    Private Sub pGetTasks()
+    Private Sub GetTasks()
         Dim ScanTaskList As Process()
         Dim ScanTask As Process
         Dim Found As Boolean
@@ -118,16 +118,16 @@ Friend Class frmTaskList
                         Select Case .ProcessName
                             Case "Point-N-Click", "ConfigPoint-N-Click"
                             Case Else
-                                Dim lstExcludeItem As String
+                                Dim excludedName As String
                                 Found = False
                                 ' Programs already in the excluded list stay out of the running
                                 ' list.
-                                For Each lstExcludeItem In lstExclude.Items
-                                    If lstExcludeItem = .ProcessName Then
+                                For Each excludedName In lstExclude.Items
+                                    If excludedName = .ProcessName Then
                                         Found = True
                                         Exit For
                                     End If
-                                Next lstExcludeItem
+                                Next excludedName
                                 If Not Found Then
                                     lstTasks.Items.Add(.ProcessName)
                                 End If

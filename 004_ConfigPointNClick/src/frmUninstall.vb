@@ -3,9 +3,7 @@ Option Explicit On
 Friend Class frmUninstall
 	Inherits System.Windows.Forms.Form
     Dim hPNC As Integer
-    Dim RV As Integer
     Const WM_CLOSE As Integer = &H10
-    Private Const END_OF_DECLARATIONS As Boolean = True
     Private Declare Function SendMessage Lib "user32"  Alias "SendMessageA"(ByVal hWnd As Integer, ByVal wmsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
 
     ''' <summary>
@@ -23,7 +21,7 @@ Friend Class frmUninstall
     ''' Errors are ignored so a missing file does not stop the remaining deletes. RmDir fails on a
     ''' directory that still has files, and that error is ignored too.
     ''' </summary>
-    Private Sub DeleteMessages()
+    Private Sub DeleteDataFiles()
         On Error Resume Next
         Kill(APLdir & "Messages.txt")
         Kill(APLdir & "readme.txt")
@@ -70,7 +68,7 @@ Friend Class frmUninstall
             RegRemoveKeys()
         End If
         If chkWillBeBack.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-            DeleteMessages()
+            DeleteDataFiles()
         End If
         RunUninstaller()
         End
@@ -110,9 +108,8 @@ Friend Class frmUninstall
                     mCnfgPNCcommon.SendMessage(hPNC, WM_COPYDATA, meHandle, ptr)
                     Runtime.InteropServices.Marshal.FreeHGlobal(ptr)
                 End If
-                ' SendMessage blocks until the target window has handled WM_CLOSE. RV is stored
-                ' but never tested.
-                RV = SendMessage(hPNC, WM_CLOSE, 0, 0)
+                ' SendMessage blocks until the target window has handled WM_CLOSE.
+                SendMessage(hPNC, WM_CLOSE, 0, 0)
             End If
         End If
 
@@ -120,7 +117,7 @@ Friend Class frmUninstall
         If Not PNCFiles Is Nothing And PNCFiles.Length > 0 Then
             hPNC = GetHandleByName("PNCBreakTimer", "PNC Break Timer")
             If hPNC Then
-                RV = SendMessage(hPNC, WM_CLOSE, 0, 0)
+                SendMessage(hPNC, WM_CLOSE, 0, 0)
             End If
         End If
 
@@ -134,7 +131,6 @@ Friend Class frmUninstall
         pHelp.FileName = cmd
         pHelp.Arguments = sArguments
         Process.Start(pHelp)
-        pHelp = Nothing
         End
     End Sub
 End Class

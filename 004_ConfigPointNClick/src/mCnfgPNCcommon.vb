@@ -455,7 +455,6 @@ Module mCnfgPNCcommon
     Private hPNC As Integer
     Public meHandle As IntPtr
     Public WinDir As String
-    Private Const END_OF_DECLARATIONS As Boolean = True
 
 
     Public RAMB(23) As frm
@@ -720,7 +719,6 @@ Module mCnfgPNCcommon
             SetValue(S_RAMBSETTINGS, K_LHgt, XStr(KV_LHgt))
             SetValue(S_RAMBSETTINGS, K_LWid, XStr(KV_LWid))
             SetValue(S_RAMBSETTINGS, K_LT, XStr(KV_LT))
-            SetValue(S_RAMBSETTINGS, K_LT, XStr(KV_LT))
             SetValue(S_RAMBSETTINGS, K_LL, XStr(KV_LL))
             SetValue(S_RAMBSETTINGS, K_LON, XStr(KV_LON))
 
@@ -836,14 +834,11 @@ Module mCnfgPNCcommon
                 ' zero lpData mean no payload is sent, only the signal to reread the settings.
                 cds.dwData = CType(UWM_PNC, IntPtr)
                 cds.cbData = 0
-                cds.lpData = CType(0, IntPtr)
+                cds.lpData = IntPtr.Zero
                 Dim size As Integer = Marshal.SizeOf(cds)
                 Dim ptr As IntPtr = Marshal.AllocHGlobal(size)
                 Marshal.StructureToPtr(cds, ptr, False)
-                'SendMe to PNC
-                ' When successful then send the message.
-                Dim IRV As IntPtr = SendMessage(hPNC, WM_COPYDATA, meHandle, ptr)
-                RV = CInt(IRV)
+                RV = CInt(SendMessage(hPNC, WM_COPYDATA, meHandle, ptr))
                 Marshal.FreeHGlobal(ptr)
             End If
         End If
@@ -855,14 +850,11 @@ Module mCnfgPNCcommon
                 Dim cds As COPYDATASTRUCT
                 cds.dwData = CType(UWM_PNC, IntPtr)
                 cds.cbData = 0
-                cds.lpData = CType(0, IntPtr)
+                cds.lpData = IntPtr.Zero
                 Dim size As Integer = Marshal.SizeOf(cds)
                 Dim ptr As IntPtr = Marshal.AllocHGlobal(size)
                 Marshal.StructureToPtr(cds, ptr, False)
-                'SendMe to PNC
-                ' When successful then send the message.
-                Dim IRV = SendMessage(hPNC, WM_COPYDATA, meHandle, ptr)
-                RV = CInt(IRV)
+                RV = CInt(SendMessage(hPNC, WM_COPYDATA, meHandle, ptr))
                 Marshal.FreeHGlobal(ptr)
             End If
         End If
@@ -887,14 +879,11 @@ Module mCnfgPNCcommon
                 Dim cds As COPYDATASTRUCT
                 cds.dwData = CType(UWM_PNC, IntPtr)
                 cds.cbData = 7 ' Should be 7 for resizing.
-                cds.lpData = CType(0, IntPtr)
+                cds.lpData = IntPtr.Zero
                 Dim size As Integer = Marshal.SizeOf(cds)
                 Dim ptr As IntPtr = Marshal.AllocHGlobal(size)
                 Marshal.StructureToPtr(cds, ptr, False)
-                'SendMe to PNC
-                ' When successful then send the message.
-                Dim IRV = SendMessage(hPNC, WM_COPYDATA, meHandle, ptr)
-                RV = CInt(IRV)
+                RV = CInt(SendMessage(hPNC, WM_COPYDATA, meHandle, ptr))
                 Marshal.FreeHGlobal(ptr)
             End If
         End If
@@ -925,14 +914,11 @@ Module mCnfgPNCcommon
                 Dim cds As COPYDATASTRUCT
                 cds.dwData = CType(UWM_PNC, IntPtr)
                 cds.cbData = 0
-                cds.lpData = CType(0, IntPtr)
+                cds.lpData = IntPtr.Zero
                 Dim size As Integer = Marshal.SizeOf(cds)
                 Dim ptr As IntPtr = Marshal.AllocHGlobal(size)
                 Marshal.StructureToPtr(cds, ptr, False)
-                'SendMe to PNC
-                ' When successful then send the message.
-                Dim IRV As IntPtr = SendMessage(hPNC, WM_COPYDATA, meHandle, ptr)
-                RV = CInt(IRV)
+                RV = CInt(SendMessage(hPNC, WM_COPYDATA, meHandle, ptr))
                 Marshal.FreeHGlobal(ptr)
             End If
         End If
@@ -943,14 +929,11 @@ Module mCnfgPNCcommon
                 Dim cds As COPYDATASTRUCT
                 cds.dwData = CType(UWM_PNC, IntPtr)
                 cds.cbData = 0
-                cds.lpData = CType(0, IntPtr)
+                cds.lpData = IntPtr.Zero
                 Dim size As Integer = Marshal.SizeOf(cds)
                 Dim ptr As IntPtr = Marshal.AllocHGlobal(size)
                 Marshal.StructureToPtr(cds, ptr, False)
-                'SendMe to PNC
-                ' When successful then send the message.
-                Dim IRV = SendMessage(hPNC, WM_COPYDATA, meHandle, ptr)
-                RV = CInt(IRV)
+                RV = CInt(SendMessage(hPNC, WM_COPYDATA, meHandle, ptr))
                 Marshal.FreeHGlobal(ptr)
             End If
         End If
@@ -980,19 +963,19 @@ Module mCnfgPNCcommon
 
         ' WorkingArea excludes the taskbar and docked toolbars, so centring uses the usable part
         ' of the monitor.
-        Dim XX As Integer = Monitors(CurrentMonitor).WorkingArea.Width
-        Dim YY As Integer = Monitors(CurrentMonitor).WorkingArea.Height
-        Dim FL As Integer = Monitors(CurrentMonitor).WorkingArea.Left
-        Dim FT As Integer = Monitors(CurrentMonitor).WorkingArea.Top
+        Dim areaWidth As Integer = Monitors(CurrentMonitor).WorkingArea.Width
+        Dim areaHeight As Integer = Monitors(CurrentMonitor).WorkingArea.Height
+        Dim newLeft As Integer = Monitors(CurrentMonitor).WorkingArea.Left
+        Dim newTop As Integer = Monitors(CurrentMonitor).WorkingArea.Top
         ' The "/" operator gives a Double, which is rounded to Integer on assignment, with halves
         ' going to the even number. For example, on a 1920-wide working area at left 0, a 601-wide
         ' form gets (1920 - 601) / 2 = 659.5, stored as 660. A form larger than the working area
         ' gets a negative offset and starts left of or above it.
-        FL += (XX - frm.Width) / 2
-        FT += (YY - frm.Height) / 2
+        newLeft += (areaWidth - frm.Width) / 2
+        newTop += (areaHeight - frm.Height) / 2
         ' Only the location is applied. The width and height of 0 are ignored because of
         ' BoundsSpecified.Location.
-        frm.SetBounds(FL, FT, 0, 0, BoundsSpecified.Location)
+        frm.SetBounds(newLeft, newTop, 0, 0, BoundsSpecified.Location)
     End Sub
 
 
@@ -1002,11 +985,11 @@ Module mCnfgPNCcommon
     ''' a separator, ready for a file name to be appended.
     ''' </summary>
     Public Function GetAppDataPath() As String
-        Dim asd As String
-        asd = Application.CommonAppDataPath
+        Dim appDataPath As String
+        appDataPath = Application.CommonAppDataPath
 
-        Dim LSIndex As Integer = asd.LastIndexOf(IO.Path.DirectorySeparatorChar)
-        GetAppDataPath = asd.Substring(0, LSIndex + 1)
+        Dim lastSeparator As Integer = appDataPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
+        GetAppDataPath = appDataPath.Substring(0, lastSeparator + 1)
 
     End Function
 

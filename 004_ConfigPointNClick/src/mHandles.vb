@@ -132,7 +132,7 @@ Module mHandles
     ''' Only the first process with that name is searched; if several windows share the title, the
     ''' last one enumerated wins, otherwise zero.
     ''' </summary>
-    Public Function GetHandleByName(ByVal name As String, ByVal rname As String) As IntPtr
+    Public Function GetHandleByName(ByVal name As String, ByVal windowTitle As String) As IntPtr
         Dim processes() As Process = Process.GetProcessesByName(name)
         GetHandleByName = IntPtr.Zero
         Dim p As Integer
@@ -147,7 +147,7 @@ Module mHandles
             Dim windows As System.Collections.IDictionary
             windows = GetOpenWindowsFromPID(processes(0).Id)
             For Each w As System.Collections.DictionaryEntry In windows
-                If w.Value.ToString() = rname Then
+                If w.Value.ToString() = windowTitle Then
                     window = CType(w.Key, IntPtr)
                 End If
             Next

@@ -1,19 +1,16 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 ''' <summary>
 ''' Monitors caches Screen objects. Only the slots below nextMonitor are filled.
 ''' </summary>
 Module mMonitors
-	'declare an array of the monitor structures
     Public Monitors() As System.Windows.Forms.Screen
     Public nextMonitor As Integer
-    Private Const END_OF_DECLARATIONS As Boolean = True
 	
 	Public Structure MonitorValues
 		Dim Handle As Integer
-		Dim Left_Renamed As Integer
-		Dim Right_Renamed As Integer
+		Dim Left As Integer
+		Dim Right As Integer
 		Dim Top As Integer
 		Dim Bottom As Integer
 		Dim WorkLeft As Integer
@@ -53,52 +50,47 @@ Module mMonitors
 	''' Returns the index in Screen.AllScreens. An unmatched name also returns 0, which cannot be
 	''' told apart from a real match at index 0.
 	''' </summary>
-	Public Function MonitorNumber(ByVal scr As String) As Integer
-		Dim cMon As Integer
-        Dim aScreen As System.Windows.Forms.Screen()
+	Public Function MonitorNumber(ByVal deviceName As String) As Integer
+		Dim index As Integer
+        Dim screens As System.Windows.Forms.Screen()
 		'loop through the screens, returning the
 		'index of the screen whose device name
-		'matches scr
-        aScreen = System.Windows.Forms.Screen.AllScreens()
-		For cMon = 0 To aScreen.Length - 1
-            If aScreen(cMon).DeviceName = scr Then
-                Return cMon
+		'matches deviceName
+        screens = System.Windows.Forms.Screen.AllScreens()
+		For index = 0 To screens.Length - 1
+            If screens(index).DeviceName = deviceName Then
+                Return index
             End If
 		Next 
 		MonitorNumber = 0
 	End Function
 	
 	Public Function GetMonitorFromForm(ByRef frm As System.Windows.Forms.Form, ByRef dwflags As Integer) As Integer
-        Dim cMon As Screen
-        cMon = Screen.FromControl(frm)
-        GetMonitorFromForm = MonitorNumber(cMon.DeviceName)
+        Dim formScreen As Screen
+        formScreen = Screen.FromControl(frm)
+        GetMonitorFromForm = MonitorNumber(formScreen.DeviceName)
 	End Function
 	
 	''' <summary>
-	''' A CurrentMonitor of -1 marks the first call. The cache is reloaded then, and again whenever
-	''' the form's screen index changes. CurrentMonitor is updated on every call.
+	''' A monitorIndex of -1 marks the first call. The cache is reloaded then, and again whenever
+	''' the form's screen index changes. monitorIndex is updated on every call.
 	''' </summary>
-	Public Sub CheckMonitors(ByRef frm As System.Windows.Forms.Form, ByRef CurrentMonitor As Integer)
+	Public Sub CheckMonitors(ByRef frm As System.Windows.Forms.Form, ByRef monitorIndex As Integer)
 		Dim NewMonitor As Integer
 		
-		'find out if the current form is on the same monitor
-		'as it was before if the global CurrentMonitor variable 
-		'is > 0. If it isn't, and the monitor handle changes,
-		'then the form has been moved to another monitor, so
-		'refresh the global Monitors() array
 		NewMonitor = MonitorNumber(System.Windows.Forms.Screen.FromHandle(frm.Handle).DeviceName)
 		
-		If CurrentMonitor = -1 Then
+		If monitorIndex = -1 Then
 			'first time thru, so load up the
 			'Monitors() array and get the current monitor
             Monitors = System.Windows.Forms.Screen.AllScreens
-			CurrentMonitor = MonitorNumber(System.Windows.Forms.Screen.FromHandle(frm.Handle).DeviceName)
+			monitorIndex = MonitorNumber(System.Windows.Forms.Screen.FromHandle(frm.Handle).DeviceName)
 		Else
-			If NewMonitor <> CurrentMonitor Then
+			If NewMonitor <> monitorIndex Then
 				'form is on another monitor
                 Monitors = System.Windows.Forms.Screen.AllScreens
 			End If
-			CurrentMonitor = MonitorNumber(System.Windows.Forms.Screen.FromHandle(frm.Handle).DeviceName)
+			monitorIndex = MonitorNumber(System.Windows.Forms.Screen.FromHandle(frm.Handle).DeviceName)
 		End If
 	End Sub
 	
@@ -183,16 +175,16 @@ Module mMonitors
 	End Function
 	
 	Private Function GetMonitorFromXYPoint(ByRef X As Integer, ByRef Y As Integer, ByRef dwflags As Integer) As Integer
-        Dim MonitorInfo As Rectangle
+        Dim pointRect As Rectangle
         Dim rc As Integer
 
-        MonitorInfo.Y = Y
-        MonitorInfo.X = X
-        MonitorInfo.Width = 1
-        MonitorInfo.Height = 1
+        pointRect.Y = Y
+        pointRect.X = X
+        pointRect.Width = 1
+        pointRect.Height = 1
         ' On an error rc stays 0, so the first screen is returned.
         On Error Resume Next
-        rc = MonitorNumber(Screen.FromRectangle(MonitorInfo).DeviceName)
+        rc = MonitorNumber(Screen.FromRectangle(pointRect).DeviceName)
         GetMonitorFromXYPoint = rc
 
 

@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Module mTransparency
     '-----------------------------------------------------------------------------
     'OS Platform constants
