@@ -9,10 +9,6 @@ Partial Friend Class frmHide
 	End Sub
 	
 	Private Sub picIcon_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles picIcon.MouseMove
-		Dim Button As Short = CShort(CInt(eventArgs.Button) \ &H100000)
-		Dim Shift As Short = CShort(CInt(System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-		Dim X As Single = eventArgs.X
-		Dim Y As Single = eventArgs.Y
 		
 		' Any mouse movement over the icon restores the caller; the helper first moves to the
 		' caller's top-left corner, then hides.

@@ -20,7 +20,7 @@ Partial Public Class frmPointClick
 	
 	' control in contact with mouse or trackball
 	Dim CurCtrl As System.Windows.Forms.Control
-	'type of control  1=menu bar, 2= VB control, 3=option
+	'type of control under the pointer: 0 button, 1 checkbox, 2 option, 3 macro Record/Delete, 4 macro list
 	Dim CtrlType As Short
 	
     ''' <summary>
@@ -33,7 +33,7 @@ Partial Public Class frmPointClick
 	''' <summary>
 	''' This is a copy of CtrlType taken when the control became Hover.
 	''' </summary>
-	Dim CAIndex As Short 'hover control index CA=Current (Hover) Array  - tells which form control the mouse is hovering over
+	Dim HoverType As Short 'tells which kind of form control the mouse is hovering over
     Dim CA_LstIndex As Short 'stores index of column browser item
     Public HoverLstIndex As Short 'stores item number of column browser hover location - shared with frmselectmacro
 
@@ -42,7 +42,7 @@ Partial Public Class frmPointClick
     ''' </summary>
     Public chkoption As ArrayList 'array of options checkboxes
     ''' <summary>
-    ''' Index 0 is Shift, 1 is Alt, 2 is Control, 3 is the break timer switch and 5 is autohide.
+    ''' Index 0 is Shift, 1 is Control, 2 is Alt, 3 is the break timer switch and 5 is autohide.
     ''' </summary>
     Public chkshift As ArrayList 'array of Shift Key checkboxes
     ''' <summary>
@@ -186,12 +186,11 @@ Partial Public Class frmPointClick
             ' clicks finish.
             Playback = True 'use playback variable to shut off hovering until macro clicks are done
             ' Mcode packs the button number in multiples of 64 and the shift flags in the
-            ' remainder. Example: Mcode 130 gives Btn 2 and Shft 2 (Control), and Btn then becomes
+            ' remainder. Example: Mcode 130 gives Btn 2 and Shft 2 (Alt), and Btn then becomes
             ' 1 after the decrement below.
             Btn = Mcode / 64 'button number held in multiples of 64 in Mcode
-            ' MOUSEEVENTF_MIDDLEUP is &H40 = 64, the same multiplier as the line above, so this is
-            ' the remainder left after the button part.
-            Shft = Mcode - Btn * MOUSEEVENTF_MIDDLEUP 'shift key value held in remainder of Mcode
+            ' The remainder after the button part is the low 6 bits, which hold the shift flags.
+            Shft = Mcode - Btn * 64 'shift key value held in remainder of Mcode
             Btn -= 1
             CType(CommandKeyControls(cmdClick), Button).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) 'push playback button
             'set playback shift keys
@@ -199,13 +198,13 @@ Partial Public Class frmPointClick
                 CType(chkshift(0), CheckBox).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
                 CType(chkshift(0), CheckBox).CheckState = System.Windows.Forms.CheckState.Checked
             End If
-            ' The bit order differs from the checkbox order: Control (bit 2) is chkshift(2) but
-            ' Alt (bit 4) is chkshift(1), so keep these pairings when editing.
-            If Shft And &H2 Then 'Control Key - signified by 2
+            ' The bit order differs from the checkbox order: Alt (bit 2) is chkshift(2) but
+            ' Control (bit 4) is chkshift(1), so keep these pairings when editing.
+            If Shft And &H2 Then 'Alt Key - signified by 2
                 CType(chkshift(2), CheckBox).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
                 CType(chkshift(2), CheckBox).CheckState = System.Windows.Forms.CheckState.Checked
             End If
-            If Shft And &H4 Then 'Alt key - signified by a value of 4
+            If Shft And &H4 Then 'Control key - signified by a value of 4
                 CType(chkshift(1), CheckBox).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
                 CType(chkshift(1), CheckBox).CheckState = System.Windows.Forms.CheckState.Checked
             End If
@@ -299,7 +298,7 @@ Partial Public Class frmPointClick
             If OffControls(located.X, located.Y) Then 'not over a control
                 If Not Hover Is Nothing Then 'has already processed the control so disable it
                     Select Case CtrlType
-                        Case 0 ' menu bar buttons
+                        Case 0 ' button
                             ' lstMacro is never recoloured by hover; its state comes from item
                             ' indexes.
                             If Not Hover Is frmSelectMacro.lstMacro Then
@@ -308,11 +307,11 @@ Partial Public Class frmPointClick
                                     GetRctl(Hover, System.Drawing.SystemColors.Control.ToArgb)
                                 End If
                             End If
-                        Case 2 ' a selected option
+                        Case 2 ' option
                             If Not Hover Is frmSelectMacro.lstMacro Then
-                                If Hover Is chkoption((0)) Or Hover Is chkoption((1)) Or Hover Is chkoption((2)) Then ' if hovering over a mouse control option button
+                                If Hover Is chkoption(0) Or Hover Is chkoption(1) Or Hover Is chkoption(2) Then ' if hovering over a mouse control option button
                                     ' Only chkoption 0 to 2 are cast to RadioButton; any other
-                                    ' control reaching the CheckBox branch with CAIndex 1 must be
+                                    ' control reaching the CheckBox branch with HoverType 1 must be
                                     ' a CheckBox or DirectCast throws.
                                     If Not DirectCast(Hover, RadioButton).Checked Then
                                         Hover.BackColor = System.Drawing.SystemColors.Control
@@ -321,7 +320,7 @@ Partial Public Class frmPointClick
                                         Hover.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) 'make selected option red (pushed down)
                                         GetRctl(Hover, KV_Red)
                                     End If
-                                ElseIf CAIndex = 1 Then
+                                ElseIf HoverType = 1 Then
                                     If DirectCast(Hover, CheckBox).CheckState = CheckState.Unchecked Then 'if checkbox is unchecked
                                         Hover.BackColor = SystemColors.Control
                                         GetRctl(Hover, SystemColors.Control.ToArgb)
@@ -331,9 +330,9 @@ Partial Public Class frmPointClick
                                     End If
                                 End If
                             End If
-                        Case 1 ' unselected option
+                        Case 1 ' checkbox
                             If Not Hover Is frmSelectMacro.lstMacro Then
-                                If Hover Is chkoption((0)) Or Hover Is chkoption((1)) Or Hover Is chkoption((2)) Then
+                                If Hover Is chkoption(0) Or Hover Is chkoption(1) Or Hover Is chkoption(2) Then
                                     If Not DirectCast(Hover, RadioButton).Checked Then
                                         Hover.BackColor = System.Drawing.SystemColors.Control
                                         GetRctl(Hover, System.Drawing.SystemColors.Control.ToArgb)
@@ -341,7 +340,7 @@ Partial Public Class frmPointClick
                                         Hover.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) 'make selected option red (pushed down)
                                         GetRctl(Hover, KV_Red)
                                     End If
-                                ElseIf CAIndex = 1 Then
+                                ElseIf HoverType = 1 Then
                                     If DirectCast(Hover, CheckBox).CheckState = CheckState.Unchecked Then 'if checkbox is unchecked
                                         Hover.BackColor = SystemColors.Control
                                         GetRctl(Hover, SystemColors.Control.ToArgb)
@@ -408,7 +407,7 @@ Partial Public Class frmPointClick
             If Not Hover Is Nothing Then 'un hover the previous hover control
                 tmrDwell.Enabled = False
                 Select Case CtrlType
-                    Case 0 ' button or picture - restore normal color
+                    Case 0 ' button - restore normal color
                         If Not Hover Is frmSelectMacro.lstMacro Then
                             If Hover.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Yellow) Then
                                 Hover.BackColor = System.Drawing.SystemColors.Control
@@ -417,7 +416,7 @@ Partial Public Class frmPointClick
                         End If
                     Case 2 '->option pushed we need to restore red color (show pushed)
                         If Not Hover Is frmSelectMacro.lstMacro Then
-                            If Hover Is chkoption((0)) Or Hover Is chkoption((1)) Or Hover Is chkoption((2)) Then 'selected option
+                            If Hover Is chkoption(0) Or Hover Is chkoption(1) Or Hover Is chkoption(2) Then 'selected option
                                 If Not DirectCast(Hover, RadioButton).Checked Then ' unpushed option - restore default color - not in current setting mode
                                     Hover.BackColor = System.Drawing.SystemColors.Control
                                     GetRctl(Hover, System.Drawing.SystemColors.Control.ToArgb)
@@ -425,7 +424,7 @@ Partial Public Class frmPointClick
                                     Hover.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) 'make selected option red (pushed down) - current settings mode
                                     GetRctl(Hover, KV_Red)
                                 End If
-                            ElseIf CAIndex = 1 Then ' if checkbox
+                            ElseIf HoverType = 1 Then ' if checkbox
                                 If DirectCast(Hover, CheckBox).CheckState = CheckState.Unchecked Then 'if checkbox is unchecked
                                     Hover.BackColor = System.Drawing.SystemColors.Control
                                     GetRctl(Hover, System.Drawing.SystemColors.Control.ToArgb)
@@ -435,9 +434,9 @@ Partial Public Class frmPointClick
                                 End If
                             End If
                         End If
-                    Case 1 ' for setting forms 
+                    Case 1 ' checkbox
                         If Not Hover Is frmSelectMacro.lstMacro Then
-                            If Hover Is chkoption((0)) Or Hover Is chkoption((1)) Or Hover Is chkoption((2)) Then 'selected option
+                            If Hover Is chkoption(0) Or Hover Is chkoption(1) Or Hover Is chkoption(2) Then 'selected option
                                 If Not DirectCast(Hover, RadioButton).Checked Then ' unpushed option - restore default color - not in current setting mode
                                     Hover.BackColor = System.Drawing.SystemColors.Control
                                     GetRctl(Hover, System.Drawing.SystemColors.Control.ToArgb)
@@ -446,7 +445,7 @@ Partial Public Class frmPointClick
                                     GetRctl(Hover, KV_Red)
                                 End If
                             Else
-                                If CAIndex = 1 Then ' if checkbox
+                                If HoverType = 1 Then ' if checkbox
                                     If DirectCast(Hover, CheckBox).CheckState = CheckState.Unchecked Then 'if checkbox is unchecked
                                         Hover.BackColor = System.Drawing.SystemColors.Control
                                         GetRctl(Hover, System.Drawing.SystemColors.Control.ToArgb)
@@ -457,13 +456,13 @@ Partial Public Class frmPointClick
                                 End If
                             End If
                         End If
-                    Case 3 ' finish temporary macro recording button
+                    Case 3 ' macro Record/Delete button
                         If Not Hover Is frmSelectMacro.lstMacro Then
                             If Hover.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Yellow) Then
                                 Hover.BackColor = System.Drawing.SystemColors.Control
                             End If
                         End If
-                    Case 4 ' ClickAll control
+                    Case 4 ' macro list
                         If Hover.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Yellow) Then
                             Hover.BackColor = System.Drawing.SystemColors.Control
                         End If
@@ -502,11 +501,11 @@ Partial Public Class frmPointClick
             If Not Hover Is Nothing Then ' restore buttons looking pushed from setting forms
                 ' A yellow plain button goes back to default unless it is PlayHover, so the
                 ' pending playback button keeps its yellow while the pointer moves on.
-                If Hover.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Yellow) And CAIndex = 0 And Not Hover Is PlayHover Then
+                If Hover.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Yellow) And HoverType = 0 And Not Hover Is PlayHover Then
                     Hover.BackColor = System.Drawing.SystemColors.Control 'this was added to default color of button - was just unchecked
                     GetRctl(Hover, System.Drawing.SystemColors.Control.ToArgb)
                 Else
-                    If CAIndex = 1 Then ' if checkbox
+                    If HoverType = 1 Then ' if checkbox
                         If DirectCast(Hover, CheckBox).CheckState = CheckState.Unchecked Then 'if checkbox is unchecked
                             Hover.BackColor = System.Drawing.SystemColors.Control
                             GetRctl(Hover, System.Drawing.SystemColors.Control.ToArgb)
@@ -519,10 +518,10 @@ Partial Public Class frmPointClick
                 System.Windows.Forms.Application.DoEvents()
             End If
 
-            ' CAIndex keeps the type of the hovered control for the restore branches on later
+            ' HoverType keeps the type of the hovered control for the restore branches on later
             ' ticks.
             Hover = CurCtrl 'set as current control (above from previous)
-            CAIndex = CtrlType 'set hover type
+            HoverType = CtrlType 'set hover type
             ' Only column browser hovers record the item index, which is what the lstMacro
             ' same-index checks compare against.
             If CtrlType = 4 Then 'column browser

@@ -10,10 +10,7 @@ Partial Public Class frmPointClick
 	Dim keyscan As Integer
 	Dim berr As Boolean
 	
-	Const VK_CONTROL As Integer = &H11s
-	Const VK_ALT As Integer = &H12s
 	Const MOUSEEVENTF_MIDDLEUP As Integer = &H40s
-	Const HELP_FINDER As Integer = 11
 	
 	Dim cButtonPressed As Control
 	
@@ -44,8 +41,8 @@ Partial Public Class frmPointClick
             ' Checked modifiers are pressed before the click and released after the Select. Hold,
             ' release and drag cases exit early and skip that common release.
             If CType(chkshift(0), CheckBox).CheckState = CheckState.Checked Then
-                keyscan = MapVirtualKey(&H10, 0)
-                keybd_event(&H10, keyscan, 0, 0)
+                keyscan = MapVirtualKey(VK_SHIFT, 0)
+                keybd_event(VK_SHIFT, keyscan, 0, 0)
             End If
             If CType(chkshift(2), CheckBox).CheckState = CheckState.Checked Then
                 keyscan = MapVirtualKey(VK_ALT, 0)
@@ -60,12 +57,12 @@ Partial Public Class frmPointClick
             Select Case Action
                 Case 2 'move action 
 
-                    Dim Maxright, maxbottom, MaxLeft, MaxTop As Integer
+                    Dim desktopWidth, desktopHeight, desktopLeft, desktopTop As Integer
 
-                    Maxright = ExDesktopWidth()
-                    maxbottom = ExDesktopHeight()
-                    MaxLeft = ExDesktopLeft()
-                    MaxTop = ExDesktopTop()
+                    desktopWidth = ExDesktopWidth()
+                    desktopHeight = ExDesktopHeight()
+                    desktopLeft = ExDesktopLeft()
+                    desktopTop = ExDesktopTop()
 
                     ' Pending messages are handled before the cursor position is read.
                     System.Windows.Forms.Application.DoEvents()
@@ -74,11 +71,11 @@ Partial Public Class frmPointClick
                     ' clamped so the whole tray stays on the desktop. Example: right edge 1920,
                     ' left 0, width 100, X 1850 gives 1850+100 >= 1920, so X becomes 1819.
                     If RAMBMoveFlag <> -1 Then
-                        If thisClick.X + RAMBArray(RAMBMoveFlag).RAMBWidth >= Maxright + MaxLeft Then
-                            thisClick.X = Maxright + MaxLeft - RAMBArray(RAMBMoveFlag).RAMBWidth - 1
+                        If thisClick.X + RAMBArray(RAMBMoveFlag).RAMBWidth >= desktopWidth + desktopLeft Then
+                            thisClick.X = desktopWidth + desktopLeft - RAMBArray(RAMBMoveFlag).RAMBWidth - 1
                         End If
-                        If thisClick.Y + RAMBArray(RAMBMoveFlag).RAMBHeight >= maxbottom + MaxTop Then
-                            thisClick.Y = maxbottom + MaxTop - RAMBArray(RAMBMoveFlag).RAMBHeight - 1
+                        If thisClick.Y + RAMBArray(RAMBMoveFlag).RAMBHeight >= desktopHeight + desktopTop Then
+                            thisClick.Y = desktopHeight + desktopTop - RAMBArray(RAMBMoveFlag).RAMBHeight - 1
                         End If
                         If thisClick.X < ExDesktopLeft() Then
                             thisClick.X = ExDesktopLeft()
@@ -86,9 +83,8 @@ Partial Public Class frmPointClick
                         If thisClick.Y < ExDesktopTop() Then
                             thisClick.Y = ExDesktopTop()
                         End If
-                        ' Multiplying by 1 leaves the value unchanged.
-                        RAMBArray(RAMBMoveFlag).frmHotSpot.Left = thisClick.X * 1
-                        RAMBArray(RAMBMoveFlag).frmHotSpot.Top = thisClick.Y * 1
+                        RAMBArray(RAMBMoveFlag).frmHotSpot.Left = thisClick.X
+                        RAMBArray(RAMBMoveFlag).frmHotSpot.Top = thisClick.Y
                         RAMBMoveFlag = -1
                         Mouse_Leave()
 
@@ -126,19 +122,19 @@ Partial Public Class frmPointClick
                         'no valid RAMB move - move parent menu
                         KV_FormTop = thisClick.Y
                         KV_FormLeft = thisClick.X
-                        If KV_FormTop < MaxTop Then
-                            KV_FormTop = MaxTop
+                        If KV_FormTop < desktopTop Then
+                            KV_FormTop = desktopTop
                         End If
                         ' Keeps the whole form inside the desktop. Example: desktop top 0, height
                         ' 1080, form height 300, pointer Y 900 gives top 780.
-                        If KV_FormTop > maxbottom + MaxTop - KV_FormHeight Then
-                            KV_FormTop = maxbottom + MaxTop - KV_FormHeight
+                        If KV_FormTop > desktopHeight + desktopTop - KV_FormHeight Then
+                            KV_FormTop = desktopHeight + desktopTop - KV_FormHeight
                         End If
-                        If KV_FormLeft < MaxLeft Then
-                            KV_FormLeft = MaxLeft
+                        If KV_FormLeft < desktopLeft Then
+                            KV_FormLeft = desktopLeft
                         End If
-                        If KV_FormLeft + KV_FormWidth > Maxright + MaxLeft Then
-                            KV_FormLeft = Maxright + MaxLeft - KV_FormWidth - 1
+                        If KV_FormLeft + KV_FormWidth > desktopWidth + desktopLeft Then
+                            KV_FormLeft = desktopWidth + desktopLeft - KV_FormWidth - 1
                         End If
                         ' Only a Normal window is moved. The position is persisted either way.
                         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
@@ -241,16 +237,14 @@ Partial Public Class frmPointClick
                     End If
 					
                     ClickNow = True
-                    ' HELP_FINDER is 11, so this restores the middle-hold action code.
-                    Action = HELP_FINDER
+                    Action = 11
                     System.Windows.Forms.Application.DoEvents()
                     'restart dwell mouse
                     Mouse_Leave()
 					
                 Case 110 'Middle hold release
 
-                    ' HELP_FINDER is 11, the middle-hold code, so the next hold starts fresh.
-                    Action = HELP_FINDER
+                    Action = 11
                     mouse_event(MOUSEEVENTF_MIDDLEUP, 0, 0, 0, 0)
                     Mouse_Leave()
 
@@ -258,7 +252,7 @@ Partial Public Class frmPointClick
                     If Not OffForm(False, True) Then
                         mouse_event(&H1s, 1, 0, 0, 0)
                     End If
-                    ClickDone(HELP_FINDER)
+                    ClickDone(11)
 					
                 Case 6 'Right click
 
@@ -317,8 +311,8 @@ Partial Public Class frmPointClick
                     mouse_event(&H8s, 0, 0, 0, 0)
                     mouse_event(&H10s, 0, 0, 0, 0)
                     If CType(chkshift(0), CheckBox).CheckState = CheckState.Checked Then
-                        keyscan = MapVirtualKey(&H10, 0)
-                        keybd_event(&H10, keyscan, &H2, 0)
+                        keyscan = MapVirtualKey(VK_SHIFT, 0)
+                        keybd_event(VK_SHIFT, keyscan, &H2, 0)
                     End If
                     If CType(chkshift(2), CheckBox).CheckState = CheckState.Checked Then
                         keyscan = MapVirtualKey(VK_ALT, 0)
@@ -342,8 +336,8 @@ Partial Public Class frmPointClick
             End Select
 
             If CType(chkshift(0), CheckBox).CheckState = CheckState.Checked Then
-                keyscan = MapVirtualKey(&H10, 0)
-                keybd_event(&H10, keyscan, &H2, 0)
+                keyscan = MapVirtualKey(VK_SHIFT, 0)
+                keybd_event(VK_SHIFT, keyscan, &H2, 0)
             End If
             If CType(chkshift(2), CheckBox).CheckState = CheckState.Checked Then
                 keyscan = MapVirtualKey(VK_ALT, 0)
@@ -419,13 +413,12 @@ Partial Public Class frmPointClick
 		
 		tmrDwell.Enabled = False
 		
-		Dim H As Control
-		Dim C As Short
+		Dim hoverCtl As Control
+		Dim hoverCtlType As Short
 		
-		H = Hover
-		C = CAIndex
+		hoverCtl = Hover
+		hoverCtlType = HoverType
 		
-		Dim CALstIndex As Short
 		Dim Index As Short
 		
 		If Hover Is Nothing Then
@@ -434,7 +427,7 @@ Partial Public Class frmPointClick
 		Else
 			
 			
-			Select Case C
+			Select Case hoverCtlType
 				Case 0 'commandbutton
 					Index = CType(Hover, System.Windows.Forms.Button).ImageIndex
 				Case 2 'radiobutton
@@ -442,7 +435,6 @@ Partial Public Class frmPointClick
 				Case 1 'checkbox
 					Index = CType(Hover, System.Windows.Forms.CheckBox).ImageIndex
 				Case 3, 4 'Listbox
-					CALstIndex = HoverLstIndex
 			End Select
 			
 			
@@ -460,7 +452,7 @@ Partial Public Class frmPointClick
 			If Recording Then
 				' While recording, radio buttons, the record box and the list are ignored, so
 				' options cannot change mid-recording.
-				If (C = 2) Or (C = 3) Or (C = 4) Then
+				If (hoverCtlType = 2) Or (hoverCtlType = 3) Or (hoverCtlType = 4) Then
 					tmrClick.Interval = 90
 					tmrClick.Enabled = True
 					Exit Sub
@@ -469,7 +461,7 @@ Partial Public Class frmPointClick
 			
 			tmrClick.Enabled = False
 			
-			Select Case C 'if no longer on same key then no action
+			Select Case hoverCtlType 'if no longer on same key then no action
 				
 				Case 0 'Command buttons
 					If Mouse_Active Then
@@ -482,12 +474,12 @@ Partial Public Class frmPointClick
 						End If
 					End If
 					'if a command that uses two clicks
-					If H.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) Then
+					If hoverCtl.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) Then
 						tmrClick.Interval = 90
 						tmrClick.Enabled = True
 						Exit Sub
 					End If
-					DoClicks(H) 'simulate click
+					DoClicks(hoverCtl) 'simulate click
 					
 				Case 1 ' check box
 					If Mouse_Active Then
@@ -495,10 +487,10 @@ Partial Public Class frmPointClick
 						tmrClick.Enabled = True
 						Exit Sub
 					End If
-					DoShift(H) 'simulate click
+					DoShift(hoverCtl) 'simulate click
 					
 				Case 2 'radio box
-					DoOptions(H) 'simulate click
+					DoOptions(hoverCtl) 'simulate click
 					
 				Case 3 'record box
 					If Mouse_Active Then
@@ -507,7 +499,7 @@ Partial Public Class frmPointClick
 						Exit Sub
 					Else
 						'if a command that uses two clicks
-						If H.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) Then
+						If hoverCtl.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) Then
 							tmrClick.Interval = 90
 							tmrClick.Enabled = True
 							Exit Sub
@@ -516,7 +508,7 @@ Partial Public Class frmPointClick
 					
 					'Makes the simulated click
 					'simulate click
-					If H Is frmSelectMacro.cmdDelete Then
+					If hoverCtl Is frmSelectMacro.cmdDelete Then
 						frmSelectMacro.cmdDelete.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
 						frmSelectMacro.cmdDelete_Click(Nothing, New System.EventArgs())
 					Else
@@ -559,7 +551,7 @@ Partial Public Class frmPointClick
 		' Wndproc_function picks the job: 0 reloads settings and 7 reapplies the stored size.
 		' Other values do nothing.
 		Select Case Wndproc_function
-			Case 0 'FIXES MESSED REGISTRY
+			Case 0 'reload settings
                 RegistryGet(True)
                 ' RegistryGet reads the saved RAMB state; open hot spots are built again at the
                 ' placements just read, and with none open the remote areas stay off.
@@ -660,12 +652,12 @@ Partial Public Class frmPointClick
         ' Unchecked gives False. Checked or Indeterminate gives True.
         KV_AUTOHIDE = CBool(CType(chkshift(5), CheckBox).CheckState)
         KV_AUTODOCK = CBool(CType(chkshift(4), CheckBox).CheckState)
-        Dim Maxright, maxbottom, MaxLeft, MaxTop As Integer
+        Dim desktopWidth, desktopHeight, desktopLeft, desktopTop As Integer
 
-        Maxright = ExDesktopWidth()
-        maxbottom = ExDesktopHeight()
-        MaxLeft = ExDesktopLeft()
-        MaxTop = ExDesktopTop()
+        desktopWidth = ExDesktopWidth()
+        desktopHeight = ExDesktopHeight()
+        desktopLeft = ExDesktopLeft()
+        desktopTop = ExDesktopTop()
         'Change all to true only when setting up macros, forms, ramb position, colours, ghost etc
         If all = True Then
             ' Position is saved only in Normal state, so minimized or maximized bounds are never
@@ -673,18 +665,18 @@ Partial Public Class frmPointClick
             ' size is the live Me.Width and Me.Height.
             If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
                 KV_FormLeft = Me.Left 'ramb
-                If KV_FormLeft < MaxLeft Then
-                    KV_FormLeft = MaxLeft
+                If KV_FormLeft < desktopLeft Then
+                    KV_FormLeft = desktopLeft
                 End If
-                If KV_FormLeft + KV_FormWidth > Maxright + MaxLeft Then
-                    KV_FormLeft = Maxright + MaxLeft - KV_FormWidth - 1
+                If KV_FormLeft + KV_FormWidth > desktopWidth + desktopLeft Then
+                    KV_FormLeft = desktopWidth + desktopLeft - KV_FormWidth - 1
                 End If
                 KV_FormTop = Me.Top 'ramb
-                If KV_FormTop < MaxTop Then
-                    KV_FormTop = MaxTop
+                If KV_FormTop < desktopTop Then
+                    KV_FormTop = desktopTop
                 End If
-                If KV_FormTop + KV_FormHeight > maxbottom + MaxTop Then
-                    KV_FormTop = maxbottom + MaxTop - KV_FormHeight - 1
+                If KV_FormTop + KV_FormHeight > desktopHeight + desktopTop Then
+                    KV_FormTop = desktopHeight + desktopTop - KV_FormHeight - 1
                 End If
 
                 'save position and saveback ghost
@@ -742,10 +734,10 @@ Partial Public Class frmPointClick
 
                 If KV_CMDKEY <> -1 Then
                     CType(CommandKeyControls(KV_CMDKEY), Button).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
-                    ' Hover and CAIndex 0 are set so tmrDwell treats this button as the hovered
+                    ' Hover and HoverType 0 are set so tmrDwell treats this button as the hovered
                     ' command.
                     Hover = CommandKeyControls(KV_CMDKEY)
-                    CAIndex = 0
+                    HoverType = 0
                     DoClicks(CommandKeyControls(KV_CMDKEY))
                 End If
             Else
@@ -823,10 +815,7 @@ Partial Public Class frmPointClick
             ' shift stays in 0..7, below 64. Move is -1 with no repeat option, else the index 0..2
             ' of the checked option. Example: option 1 with Shift and Ctrl gives (1+1)*64 + 5 =
             ' 133. With no option it is 0*64 + 5 = 5.
-            cmdCode = (move + 1) * MOUSEEVENTF_MIDDLEUP + shift
-            'MOUSEEVENTF_MIDDLEUP = 64 ~ 1000000 (7 BITS)IS THE HIGHEST
-            'POSSIBLE NUMBER THAT CAN BE ADDED FOR
-            'SHIFT AND A MOVE
+            cmdCode = (move + 1) * 64 + shift
 
             cmdkey = key
             Call RecordClicks(cmdkey, cmdCode)

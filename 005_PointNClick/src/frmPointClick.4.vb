@@ -134,31 +134,31 @@ Partial Public Class frmPointClick
             End If
         Next i
         If frmSelectMacro.Visible Then
-            TempCtrl = CType(frmSelectMacro.cmdRecord, Button)
+            TempCtrl = frmSelectMacro.cmdRecord
             formrect = TempCtrl.RectangleToScreen(TempCtrl.DisplayRectangle)
             If X > formrect.Left And X < formrect.Right Then
                 If Y > formrect.Top And Y < formrect.Bottom Then
-                    CurCtrl = CType(frmSelectMacro.cmdRecord, Control)
+                    CurCtrl = frmSelectMacro.cmdRecord
                     CtrlType = 3
                     Exit Sub
                 End If
             End If
 
-            TempCtrl = CType(frmSelectMacro.cmdDelete, Button)
+            TempCtrl = frmSelectMacro.cmdDelete
             formrect = TempCtrl.RectangleToScreen(TempCtrl.DisplayRectangle)
             If X > formrect.Left And X < formrect.Right Then
                 If Y > formrect.Top And Y < formrect.Bottom Then
-                    CurCtrl = CType(frmSelectMacro.cmdDelete, Control)
+                    CurCtrl = frmSelectMacro.cmdDelete
                     CtrlType = 3
                     Exit Sub
                 End If
             End If
 
-            TempCtrl = CType(frmSelectMacro.lstMacro, ListBox)
+            TempCtrl = frmSelectMacro.lstMacro
             formrect = TempCtrl.RectangleToScreen(TempCtrl.DisplayRectangle)
             If X > formrect.Left And X < formrect.Right Then
                 If Y > formrect.Top And Y < formrect.Bottom Then
-                    CurCtrl = CType(frmSelectMacro.lstMacro, Control)
+                    CurCtrl = frmSelectMacro.lstMacro
                     CtrlType = 4
                     ' The list's current selection is captured with the hit. It is -1 when nothing
                     ' is selected.
@@ -175,7 +175,7 @@ Partial Public Class frmPointClick
                     CurCtrl = RAMBArray(i).CArray
                     ' For a hot spot the type comes from its own RAMBArray entry, not from the
                     ' fixed codes above, and OnRamb marks the hit.
-                    CtrlType = RAMBArray(i).CAIndex
+                    CtrlType = RAMBArray(i).CtrlType
                     OnRamb = True
                     Exit Sub
                 End If
@@ -435,7 +435,7 @@ Partial Public Class frmPointClick
         End If
     End Sub
 
-    'check mouse/Raabs movment and start cursor after dwell time
+    'check mouse/RAMB movement and start cursor after dwell time
     Private Sub Poll_Mouse()
         Dim OutsideForms As Boolean
         Dim PollPoint As Point
@@ -470,7 +470,6 @@ Partial Public Class frmPointClick
             End If
             Exit Sub
         End If
-        Dim Lastpause As Short
 
         ' Movement is tested per axis against KV_Sensitivity. Example: with 5, going from
         ' (100,100) to (104,106) counts as a move because the Y step is 6.
@@ -534,8 +533,7 @@ Partial Public Class frmPointClick
             Else
                 ' The pointer stayed within KV_Sensitivity. The base point follows it, so slow
                 ' drift never adds up to a move.
-                Lastpause = 3
-                StartCursor(Lastpause)
+                StartCursor(3)
                 LastX = X
                 LastY = Y
             End If

@@ -4,7 +4,7 @@ Partial Public Class frmPointClick
 	''' Aborts any pending click. Any button or modifier still held down is released before the
 	''' panel and its flags are reset. The parameter is never read.
 	''' </summary>
-	Sub DoCancel(ByRef click_Renamed As Boolean)
+	Sub DoCancel(ByRef clickFlag As Boolean)
 
 		
 		tmrTracker.Enabled = False
@@ -31,12 +31,12 @@ Partial Public Class frmPointClick
 		Mouse_Pending = False
 		FirstX = -999999
 		
-		' Flag 2 is KEYEVENTF_KEYUP and virtual key 16 is Shift. The key-ups must be sent before
+		' Flag 2 is KEYEVENTF_KEYUP. The key-ups must be sent before
 		' the boxes are unchecked below, because the check state is the only record of which
 		' modifiers are held.
 		If chkshift(0).CheckState = System.Windows.Forms.CheckState.Checked Then
-			keyscan = MapVirtualKey(16, 0)
-			keybd_event(16, CType(keyscan, Byte), 2, 0)
+			keyscan = MapVirtualKey(VK_SHIFT, 0)
+			keybd_event(VK_SHIFT, CType(keyscan, Byte), 2, 0)
 		End If
 		If chkshift(2).CheckState = System.Windows.Forms.CheckState.Checked Then
 			keyscan = MapVirtualKey(VK_ALT, 0)
@@ -105,8 +105,8 @@ Partial Public Class frmPointClick
 		If Not key = 7 Then
 			CommandKeyControls(7).BackColor = System.Drawing.SystemColors.Control
 		End If
-		If Not key = HELP_FINDER Then
-			CommandKeyControls(HELP_FINDER).BackColor = System.Drawing.SystemColors.Control
+		If Not key = 11 Then
+			CommandKeyControls(11).BackColor = System.Drawing.SystemColors.Control
 		End If
 		If Not key = 4 Then
 			CommandKeyControls(4).BackColor = System.Drawing.SystemColors.Control
@@ -126,7 +126,7 @@ Partial Public Class frmPointClick
 		If KV_RAMB And KV_RAMBVisual Then
 			Dim i As Short
 			For i = 0 To RAMBCount - 1
-				If RAMBArray(i).CAIndex = 0 AndAlso Not CType(RAMBArray(i).CArray, System.Windows.Forms.Button).ImageIndex = key Then
+				If RAMBArray(i).CtrlType = 0 AndAlso Not CType(RAMBArray(i).CArray, System.Windows.Forms.Button).ImageIndex = key Then
 					RAMBArray(i).frmHotSpot.BackColor = System.Drawing.SystemColors.Control
 				End If
 			Next 
@@ -143,13 +143,13 @@ Partial Public Class frmPointClick
 		System.Windows.Forms.Application.DoEvents()
 	End Sub
 	
-	Public Sub DoOptions(ByVal CArray_local As System.Windows.Forms.Control)
+	Public Sub DoOptions(ByVal ctl As System.Windows.Forms.Control)
 		
 		' Mode changes are ignored while a macro is being recorded.
 		If Recording Then Exit Sub
 		
 		' DoOptions Clicked
-		If CArray_local Is chkoption(1) Then
+		If ctl Is chkoption(1) Then
 			If chkoption(1).Checked Then
 				Mouse_Active = False
 				WaitForMove = True
@@ -160,7 +160,7 @@ Partial Public Class frmPointClick
 				chkoption(1).BackColor = System.Drawing.SystemColors.Control
 				' The radio state is flipped by hand here, so the branch taken depends on the
 				' state before this line.
-				CType(CArray_local, System.Windows.Forms.RadioButton).Checked = Not CType(CArray_local, System.Windows.Forms.RadioButton).Checked
+				CType(ctl, System.Windows.Forms.RadioButton).Checked = Not CType(ctl, System.Windows.Forms.RadioButton).Checked
 				GetRctl(chkoption(1), System.Drawing.SystemColors.Control.ToArgb())
 				ClearAllClicks(-1)
 				If KV_STARTLEFT Then
@@ -176,14 +176,14 @@ Partial Public Class frmPointClick
 				chkoption(0).BackColor = System.Drawing.SystemColors.Control
 				chkoption(2).BackColor = System.Drawing.SystemColors.Control
 				chkoption(1).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
-				CType(CArray_local, System.Windows.Forms.RadioButton).Checked = Not CType(CArray_local, System.Windows.Forms.RadioButton).Checked
+				CType(ctl, System.Windows.Forms.RadioButton).Checked = Not CType(ctl, System.Windows.Forms.RadioButton).Checked
 				GetRctl(chkoption(0), System.Drawing.SystemColors.Control.ToArgb())
 				GetRctl(chkoption(2), System.Drawing.SystemColors.Control.ToArgb())
 				GetRctl(chkoption(1), KV_Red)
 			End If
 		End If
 		' DoOptions Clicked
-		If CArray_local Is chkoption(0) Then
+		If ctl Is chkoption(0) Then
 			If Not chkoption(0).Checked Then
 				Mouse_Active = False
 				WaitForMove = True
@@ -194,7 +194,7 @@ Partial Public Class frmPointClick
 				chkoption(2).BackColor = System.Drawing.SystemColors.Control
 				GetRctl(chkoption(2), System.Drawing.SystemColors.Control.ToArgb())
 				chkoption(0).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
-				CType(CArray_local, System.Windows.Forms.RadioButton).Checked = Not CType(CArray_local, System.Windows.Forms.RadioButton).Checked
+				CType(ctl, System.Windows.Forms.RadioButton).Checked = Not CType(ctl, System.Windows.Forms.RadioButton).Checked
 				GetRctl(chkoption(0), KV_Red)
 			Else
 				Mouse_Active = False
@@ -202,7 +202,7 @@ Partial Public Class frmPointClick
 				RepeatFirstMove = True
 				WaitForMove = False
 				chkoption(0).BackColor = System.Drawing.SystemColors.Control
-				CType(CArray_local, System.Windows.Forms.RadioButton).Checked = Not CType(CArray_local, System.Windows.Forms.RadioButton).Checked
+				CType(ctl, System.Windows.Forms.RadioButton).Checked = Not CType(ctl, System.Windows.Forms.RadioButton).Checked
 				GetRctl(chkoption(0), System.Drawing.SystemColors.Control.ToArgb())
 				' With KV_STARTLEFT set, leaving a mode re-arms the left click (index 3) at once.
 				If KV_STARTLEFT Then
@@ -213,7 +213,7 @@ Partial Public Class frmPointClick
 			End If
 		End If
 		' DoOptions Clicked
-		If CArray_local Is chkoption(2) Then
+		If ctl Is chkoption(2) Then
 			If Not chkoption(2).Checked Then
 				Mouse_Active = False
 				WaitForMove = True
@@ -223,7 +223,7 @@ Partial Public Class frmPointClick
 				' first.
 				If CommandKeyControls(5).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) _
 					Or CommandKeyControls(7).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) _
-					Or CommandKeyControls(HELP_FINDER).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) _
+					Or CommandKeyControls(11).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) _
 					Or CommandKeyControls(4).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) _
 					Or CommandKeyControls(12).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) _
 					Or CommandKeyControls(13).BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red) _
@@ -264,30 +264,30 @@ Partial Public Class frmPointClick
 		
 	End Sub
 	
-	Public Sub DoShift(ByVal CArray_local As System.Windows.Forms.Control)
+	Public Sub DoShift(ByVal ctl As System.Windows.Forms.Control)
 		
 		' shift Clicked
-		If Not CType(CArray_local, System.Windows.Forms.CheckBox).CheckState = System.Windows.Forms.CheckState.Checked Then
+		If Not CType(ctl, System.Windows.Forms.CheckBox).CheckState = System.Windows.Forms.CheckState.Checked Then
 			' The box with ImageIndex 6 starts the RAMB tool. It cannot be switched on while the
 			' settings tool runs, because RAMB was stopped when that tool opened; a beep signals
 			' the refusal.
-			If Not CType(CArray_local, System.Windows.Forms.CheckBox).ImageIndex = 6 Or Not CPNC_Active Then
-				CArray_local.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
-				CType(CArray_local, System.Windows.Forms.CheckBox).CheckState = System.Windows.Forms.CheckState.Checked
-				GetRctl(chkshift(CType(CArray_local, System.Windows.Forms.CheckBox).ImageIndex), KV_Red)
+			If Not CType(ctl, System.Windows.Forms.CheckBox).ImageIndex = 6 Or Not CPNC_Active Then
+				ctl.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
+				CType(ctl, System.Windows.Forms.CheckBox).CheckState = System.Windows.Forms.CheckState.Checked
+				GetRctl(chkshift(CType(ctl, System.Windows.Forms.CheckBox).ImageIndex), KV_Red)
 			Else
 				Beep()
 			End If
 		Else
-			CArray_local.BackColor = System.Drawing.SystemColors.Control
-			CType(CArray_local, System.Windows.Forms.CheckBox).CheckState = System.Windows.Forms.CheckState.Unchecked
-			GetRctl(chkshift(CType(CArray_local, System.Windows.Forms.CheckBox).ImageIndex), System.Drawing.SystemColors.Control.ToArgb())
+			ctl.BackColor = System.Drawing.SystemColors.Control
+			CType(ctl, System.Windows.Forms.CheckBox).CheckState = System.Windows.Forms.CheckState.Unchecked
+			GetRctl(chkshift(CType(ctl, System.Windows.Forms.CheckBox).ImageIndex), System.Drawing.SystemColors.Control.ToArgb())
 		End If
 		If SoundON Or RAMBSoundOn Then StopCursor()
 		If Not KV_SelectSound Then
 			berr = WavPlay.WavePlay(APLdir & "done.wav", False)
 		End If
-		If CArray_local Is chkshift(5) Then
+		If ctl Is chkshift(5) Then
 			' A manual hide/show change overrides the state that was saved when the settings tool
 			' opened.
 			If RestoreHide Then RestoreHide = False
@@ -296,7 +296,7 @@ Partial Public Class frmPointClick
 				AutoShow()
 			End If
 		End If
-		If CArray_local Is chkshift(7) Then
+		If ctl Is chkshift(7) Then
 			If chkshift(7).CheckState = System.Windows.Forms.CheckState.Unchecked Then
 				KV_MACRO = False
 			Else
@@ -306,7 +306,7 @@ Partial Public Class frmPointClick
 			' Any macro toggle is saved to the registry at once.
 			Call RegistryPut(True)
 		End If
-		If CArray_local Is chkshift(6) Then
+		If ctl Is chkshift(6) Then
 			If chkshift(6).CheckState = System.Windows.Forms.CheckState.Checked Then
 				StartRAMB()
 			Else
@@ -322,12 +322,12 @@ Partial Public Class frmPointClick
 	''' button's own index so the highlight stays. Action takes the button's ImageIndex, except for
 	''' Cancel.
 	''' </summary>
-	Public Sub DoClicks(ByVal CArray_local As System.Windows.Forms.Control)
-		CArray_local.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
-		GetRctl(CArray_local, KV_Red)
+	Public Sub DoClicks(ByVal ctl As System.Windows.Forms.Control)
+		ctl.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
+		GetRctl(ctl, KV_Red)
 		
 		System.Windows.Forms.Application.DoEvents()
-		cButtonPressed = CArray_local
+		cButtonPressed = ctl
 		ClearAllClicks(CShort((CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex))
 		' Cancel leaves Action as it is, so DoCancel still sees a held button and releases it.
 		If CType(cButtonPressed, System.Windows.Forms.Button).ImageIndex <> 9 And CType(cButtonPressed, System.Windows.Forms.Button).ImageIndex <> MacroCancel Then
@@ -436,7 +436,7 @@ Partial Public Class frmPointClick
 				If chkoption(2).Checked Then
 					If (CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex = 5 _
 						Or (CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex = 7 _
-						Or (CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex = HELP_FINDER _
+						Or (CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex = 11 _
 						Or (CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex = 4 _
 						Or (CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex = 13 _
 						Or (CType(cButtonPressed, System.Windows.Forms.Button)).ImageIndex = 12 _
@@ -465,11 +465,11 @@ Partial Public Class frmPointClick
 	''' Replays a recorded click. Action comes from the recorded index, not the button's ImageIndex,
 	''' and cButtonPressed is left unchanged.
 	''' </summary>
-	Public Sub DoPlaybackClicks(ByVal CArray_local As System.Windows.Forms.Control, ByVal CAIndex_local As Short)
-		CArray_local.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
-		GetRctl(CArray_local, KV_Red)
+	Public Sub DoPlaybackClicks(ByVal ctl As System.Windows.Forms.Control, ByVal keyIndex As Short)
+		ctl.BackColor = System.Drawing.ColorTranslator.FromOle(KV_Red)
+		GetRctl(ctl, KV_Red)
 		System.Windows.Forms.Application.DoEvents()
-		Action = CAIndex_local
+		Action = keyIndex
 		RepeatFirstMove = True
 		WaitForMove = True
 		SendClick()
@@ -573,8 +573,8 @@ Partial Public Class frmPointClick
 		If PNCBreakTimer Then
 			' The break timer is found by process name and window title and then sent WM_CLOSE
 			' (16).
-			Dim IsOpen() As Process = Process.GetProcessesByName("PNCBreakTimer")
-			If Not IsOpen Is Nothing And IsOpen.Length > 0 Then
+			Dim breakTimers() As Process = Process.GetProcessesByName("PNCBreakTimer")
+			If Not breakTimers Is Nothing And breakTimers.Length > 0 Then
 				hPNC = mHandles.GetHandleByName("PNCBreakTimer", "PNC Break Timer")
 				If hPNC <> 0 Then
 					SendResult = SendMessage(hPNC, 16, IntPtr.Zero, IntPtr.Zero)

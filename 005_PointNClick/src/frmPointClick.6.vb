@@ -4,17 +4,17 @@ Partial Public Class frmPointClick
 
     Const LB_ITEMFROMPOINT As Int32 = &H1A9
 
-    Private Sub StoreRAMBARRAY(ByRef kv_l As Single, ByRef kv_t As Single, ByRef kv_hgt As Short, ByRef kv_wid As Short, ByRef Index As Short, ByRef ca_type As Short)
-        ' ca_type selects the list: 0 is CommandKeyControls, 1 is chkshift and 2 is chkoption.
+    Private Sub StoreRAMBARRAY(ByRef areaLeft As Single, ByRef areaTop As Single, ByRef areaHeight As Short, ByRef areaWidth As Short, ByRef Index As Short, ByRef ctlType As Short)
+        ' ctlType selects the list: 0 is CommandKeyControls, 1 is chkshift and 2 is chkoption.
         ' Index is used both as an ImageIndex for FindCtrlFromIndex and as a list position for the
         ' image and colour below. Each control's ImageIndex must equal its position in its list,
         ' or the hotspot copies one control while tracking another.
-        RAMBArray(RAMBCount).CAIndex = ca_type
-        RAMBArray(RAMBCount).CArray = FindCtrlFromIndex(Index, ca_type)    'This is where FindCtrlFromIndex(Index, ca_type) must go to allow compiler to find correct control.
-        RAMBArray(RAMBCount).RAMBHeight = kv_hgt
-        RAMBArray(RAMBCount).RAMBWidth = kv_wid
+        RAMBArray(RAMBCount).CtrlType = ctlType
+        RAMBArray(RAMBCount).CArray = FindCtrlFromIndex(Index, ctlType)
+        RAMBArray(RAMBCount).RAMBHeight = areaHeight
+        RAMBArray(RAMBCount).RAMBWidth = areaWidth
         RAMBArray(RAMBCount).frmHotSpot = New HiddenToolWindow
-        Select Case ca_type
+        Select Case ctlType
             Case 0 'A command button
                 RAMBArray(RAMBCount).frmHotSpot.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
                 RAMBArray(RAMBCount).frmHotSpot.BackgroundImage = CType(CommandKeyControls.Item(Index), System.Windows.Forms.Button).Image
@@ -28,10 +28,10 @@ Partial Public Class frmPointClick
                 RAMBArray(RAMBCount).frmHotSpot.BackgroundImage = CType(chkshift.Item(Index), System.Windows.Forms.CheckBox).Image
                 RAMBArray(RAMBCount).frmHotSpot.BackColor = CType(chkshift.Item(Index), System.Windows.Forms.CheckBox).BackColor
         End Select
-        RAMBArray(RAMBCount).frmHotSpot.Left = kv_l
-        RAMBArray(RAMBCount).frmHotSpot.Top = kv_t
-        RAMBArray(RAMBCount).frmHotSpot.Height = kv_hgt
-        RAMBArray(RAMBCount).frmHotSpot.Width = kv_wid
+        RAMBArray(RAMBCount).frmHotSpot.Left = areaLeft
+        RAMBArray(RAMBCount).frmHotSpot.Top = areaTop
+        RAMBArray(RAMBCount).frmHotSpot.Height = areaHeight
+        RAMBArray(RAMBCount).frmHotSpot.Width = areaWidth
 
         If KV_RAMBVisual = True Then
             ' KV_RAMBGHOST is on a 0 to 255 scale, so 128 gives an opacity of about 0.5.
@@ -50,75 +50,75 @@ Partial Public Class frmPointClick
         InRAMB = True
 
         'Open up the RAMB Keys
-        Dim ca_what, ca_type As Short
+        Dim keyIndex, ctlType As Short
         ' Up to 17 hotspots can be stored here, so RAMBArray must have room for 17 entries.
         If KV_LON = True Then
-            ca_what = 3 : ca_type = 0
-            StoreRAMBARRAY(KV_LL, KV_LT, KV_LHgt, KV_LWid, ca_what, ca_type)
+            keyIndex = 3 : ctlType = 0
+            StoreRAMBARRAY(KV_LL, KV_LT, KV_LHgt, KV_LWid, keyIndex, ctlType)
         End If
         If KV_L2ON = True Then
-            ca_what = 4 : ca_type = 0
-            StoreRAMBARRAY(KV_L2L, KV_L2T, KV_L2Hgt, KV_L2Wid, ca_what, ca_type)
+            keyIndex = 4 : ctlType = 0
+            StoreRAMBARRAY(KV_L2L, KV_L2T, KV_L2Hgt, KV_L2Wid, keyIndex, ctlType)
         End If
         If KV_LDON = True Then
-            ca_what = 5 : ca_type = 0
-            StoreRAMBARRAY(KV_LDL, KV_LDT, KV_LDHgt, KV_LDWid, ca_what, ca_type)
+            keyIndex = 5 : ctlType = 0
+            StoreRAMBARRAY(KV_LDL, KV_LDT, KV_LDHgt, KV_LDWid, keyIndex, ctlType)
         End If
         If KV_RON = True Then
-            ca_what = 6 : ca_type = 0
-            StoreRAMBARRAY(KV_RL, KV_RT, KV_RHgt, KV_RWid, ca_what, ca_type)
+            keyIndex = 6 : ctlType = 0
+            StoreRAMBARRAY(KV_RL, KV_RT, KV_RHgt, KV_RWid, keyIndex, ctlType)
         End If
         If KV_R2ON = True Then
-            ca_what = 12 : ca_type = 0
-            StoreRAMBARRAY(KV_R2L, KV_R2T, KV_R2Hgt, KV_R2Wid, ca_what, ca_type)
+            keyIndex = 12 : ctlType = 0
+            StoreRAMBARRAY(KV_R2L, KV_R2T, KV_R2Hgt, KV_R2Wid, keyIndex, ctlType)
         End If
         If KV_RDON = True Then
-            ca_what = 7 : ca_type = 0
-            StoreRAMBARRAY(KV_RDL, KV_RDT, KV_RDHgt, KV_RDWid, ca_what, ca_type)
+            keyIndex = 7 : ctlType = 0
+            StoreRAMBARRAY(KV_RDL, KV_RDT, KV_RDHgt, KV_RDWid, keyIndex, ctlType)
         End If
         If KV_MON = True Then
-            ca_what = 10 : ca_type = 0
-            StoreRAMBARRAY(KV_ML, KV_MT, KV_MHgt, KV_MWid, ca_what, ca_type)
+            keyIndex = 10 : ctlType = 0
+            StoreRAMBARRAY(KV_ML, KV_MT, KV_MHgt, KV_MWid, keyIndex, ctlType)
         End If
         If KV_M2ON = True Then
-            ca_what = 13 : ca_type = 0
-            StoreRAMBARRAY(KV_M2L, KV_M2T, KV_M2Hgt, KV_M2Wid, ca_what, ca_type)
+            keyIndex = 13 : ctlType = 0
+            StoreRAMBARRAY(KV_M2L, KV_M2T, KV_M2Hgt, KV_M2Wid, keyIndex, ctlType)
         End If
         If KV_MDON = True Then
-            ca_what = 11 : ca_type = 0
-            StoreRAMBARRAY(KV_MDL, KV_MDT, KV_MDHgt, KV_MDWid, ca_what, ca_type)
+            keyIndex = 11 : ctlType = 0
+            StoreRAMBARRAY(KV_MDL, KV_MDT, KV_MDHgt, KV_MDWid, keyIndex, ctlType)
         End If
         If KV_SON = True Then
-            ca_what = 0 : ca_type = 1
-            StoreRAMBARRAY(KV_SL, KV_ST, KV_SHgt, KV_SWid, ca_what, ca_type)
+            keyIndex = 0 : ctlType = 1
+            StoreRAMBARRAY(KV_SL, KV_ST, KV_SHgt, KV_SWid, keyIndex, ctlType)
         End If
         If KV_AON = True Then
-            ca_what = 2 : ca_type = 1
-            StoreRAMBARRAY(KV_AL, KV_AT, KV_AHgt, KV_AWid, ca_what, ca_type)
+            keyIndex = 2 : ctlType = 1
+            StoreRAMBARRAY(KV_AL, KV_AT, KV_AHgt, KV_AWid, keyIndex, ctlType)
         End If
         If KV_CON = True Then
-            ca_what = 1 : ca_type = 1
-            StoreRAMBARRAY(KV_CL, KV_CT, KV_CHgt, KV_CWid, ca_what, ca_type)
+            keyIndex = 1 : ctlType = 1
+            StoreRAMBARRAY(KV_CL, KV_CT, KV_CHgt, KV_CWid, keyIndex, ctlType)
         End If
         If KV_RFON = True Then
-            ca_what = 2 : ca_type = 2
-            StoreRAMBARRAY(KV_RFL, KV_RFT, KV_RFHgt, KV_RFWid, ca_what, ca_type)
+            keyIndex = 2 : ctlType = 2
+            StoreRAMBARRAY(KV_RFL, KV_RFT, KV_RFHgt, KV_RFWid, keyIndex, ctlType)
         End If
         If KV_RMON = True Then
-            ca_what = 1 : ca_type = 2
-            StoreRAMBARRAY(KV_RML, KV_RMT, KV_RMHgt, KV_RMWid, ca_what, ca_type)
+            keyIndex = 1 : ctlType = 2
+            StoreRAMBARRAY(KV_RML, KV_RMT, KV_RMHgt, KV_RMWid, keyIndex, ctlType)
         End If
         If KV_RNMON = True Then
-            ca_what = 0 : ca_type = 2
-            StoreRAMBARRAY(KV_RNML, KV_RNMT, KV_RNMHgt, KV_RNMWid, ca_what, ca_type)
+            keyIndex = 0 : ctlType = 2
+            StoreRAMBARRAY(KV_RNML, KV_RNMT, KV_RNMHgt, KV_RNMWid, keyIndex, ctlType)
         End If
         If KV_XON = True Then
-            ca_what = 9 : ca_type = 0
-            StoreRAMBARRAY(KV_XL, KV_XT, KV_XHgt, KV_XWid, ca_what, ca_type)
+            keyIndex = 9 : ctlType = 0
+            StoreRAMBARRAY(KV_XL, KV_XT, KV_XHgt, KV_XWid, keyIndex, ctlType)
         End If
         If KV_RLON = True Then
-            ca_what = 8 : ca_type = 0
-            StoreRAMBARRAY(KV_RLL, KV_RLT, KV_RLHgt, KV_RLWid, ca_what, ca_type)
+            keyIndex = 8 : ctlType = 0
+            StoreRAMBARRAY(KV_RLL, KV_RLT, KV_RLHgt, KV_RLWid, keyIndex, ctlType)
         End If
 
         'Figure out what to do to show user they are ready to RAMB

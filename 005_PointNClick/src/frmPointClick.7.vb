@@ -1,13 +1,12 @@
 Partial Public Class frmPointClick
     Inherits System.Windows.Forms.Form
 
-    Private NotMe As Boolean 'True: don't close AL_Cancel nor RAMB
+    Private NotMe As Boolean 'True: WndProc ignores the restore request (command 3)
     Dim Clicked As Boolean
     Dim SendResult As Integer 'Return Values
     Dim hCursor As Long
     Dim hOldCursor As Long
     Dim ShortCutName As String
-    Private Const HELP_TAB As Integer = 15
 
     Private Sub frmPointClick_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         'Set up global (public) variables
@@ -25,18 +24,18 @@ POPuP:      PncProcs = Process.GetProcessesByName("PointNClick")
             ' copy still exits.
             AL_Handle = GetHandleByName("PointNClick", "Point-N-Click") 'Get AL_Handle of main Form
             If AL_Handle <> Nothing Then
-                Dim mystr As COPYDATASTRUCT
-                Dim myallocstr As IntPtr
-                mystr.dwData = UWM_PNC
-                mystr.cbData = 3
-                mystr.lpData = Nothing
-                myallocstr = Runtime.InteropServices.Marshal.AllocHGlobal(Runtime.InteropServices.Marshal.SizeOf(mystr))
-                Runtime.InteropServices.Marshal.StructureToPtr(mystr, myallocstr, False)
+                Dim copyData As COPYDATASTRUCT
+                Dim copyDataPtr As IntPtr
+                copyData.dwData = UWM_PNC
+                copyData.cbData = 3
+                copyData.lpData = Nothing
+                copyDataPtr = Runtime.InteropServices.Marshal.AllocHGlobal(Runtime.InteropServices.Marshal.SizeOf(copyData))
+                Runtime.InteropServices.Marshal.StructureToPtr(copyData, copyDataPtr, False)
                 ' Command 3 asks the running copy to restore its window and clear chkshift(5).
                 ' SendMessage returns only after the receiver has handled it, so the block can be
                 ' freed right after.
-                SendResult = SendMessage(AL_Handle, WM_COPYDATA, Me.Handle, myallocstr)
-                Runtime.InteropServices.Marshal.FreeHGlobal(myallocstr)
+                SendResult = SendMessage(AL_Handle, WM_COPYDATA, Me.Handle, copyDataPtr)
+                Runtime.InteropServices.Marshal.FreeHGlobal(copyDataPtr)
             End If
             ' End stops the process without running FormClosing, so the tray icon is removed here
             ' to keep it from lingering.
@@ -76,7 +75,7 @@ POPuP:      PncProcs = Process.GetProcessesByName("PointNClick")
         CommandKeyControls.Add(_cmdKeys_13)
         CommandKeyControls.Add(_cmdKeys_14)
 
-        MacroCancel = HELP_TAB
+        MacroCancel = 15 ' ImageIndex of the macro cancel image
         'Continue setting up the Form
         CurCtrl = Nothing
         Hover = Nothing
@@ -191,10 +190,7 @@ POPuP:      PncProcs = Process.GetProcessesByName("PointNClick")
     End Sub
 
     Private Sub frmPointClick_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
-        Dim Button As Short = eventArgs.Button \ &H100000
-        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = CSng(eventArgs.X)
-        Dim Y As Single = CSng(eventArgs.Y)
         Select Case CInt(X)
             Case 512, 514, 517
                 TrayIcon_Click()
@@ -202,7 +198,6 @@ POPuP:      PncProcs = Process.GetProcessesByName("PointNClick")
     End Sub
 
     Private Sub frmPointClick_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim Cancel As Boolean = eventArgs.Cancel
         eventArgs.Cancel = False
         StopTimers = True 'Now Halt timer activities
         TrayIcon.Dispose()
@@ -213,7 +208,7 @@ POPuP:      PncProcs = Process.GetProcessesByName("PointNClick")
         ' no hook was set.
         On Error Resume Next 'In case we were not hooked
         ' Kill_Flag is set by companion command 2, which makes closing skip the registry save.
-        If Not CBool(Kill_Flag) Then
+        If Not Kill_Flag Then
             RegistryPut(True) 'Save registry items
         End If
         KillRAMB()
@@ -281,7 +276,7 @@ POPuP:      PncProcs = Process.GetProcessesByName("PointNClick")
             Case UWM_PNC
                 Exit Sub
             Case WM_COPYDATA
-                Dim TheData As New COPYDATASTRUCT
+                Dim TheData As COPYDATASTRUCT
                 TheData = CType(System.Runtime.InteropServices.Marshal.PtrToStructure(uMsg.LParam, GetType(COPYDATASTRUCT)), COPYDATASTRUCT)
                 If CInt(TheData.dwData) = UWM_PNC Then
                     Wndproc_function = TheData.cbData
@@ -351,6 +346,5 @@ POPuP:      PncProcs = Process.GetProcessesByName("PointNClick")
             Case Else
                 MyBase.WndProc(uMsg)
         End Select
-        Exit Sub
     End Sub
 End Class

@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic
-Imports System.IO.File
 ''' <summary>
 ''' Side panel kept docked beside frmcaller; tmrAttach re-docks it every 75 ms, and pbMacro on the
 ''' main form marks the side it sits on.
@@ -17,7 +15,7 @@ Friend Class frmSelectMacro
         If KV_SelectSound = False Then WavPlay.WavePlay(APLdir & "done.wav", False)
         ' The delete tool starts only when there is at least one macro, and settings are written
         ' before it starts.
-        If Not (MacroCount <= 0) Then
+        If MacroCount > 0 Then
             frmcaller.RegistryPut(True)
             System.Windows.Forms.Application.DoEvents()
             System.Diagnostics.Process.Start(APLdir & "PNCMacro.exe", "delete")
@@ -32,7 +30,7 @@ Friend Class frmSelectMacro
         If KV_SelectSound = False Then WavPlay.WavePlay(APLdir & "done.wav", False)
         System.Windows.Forms.Application.DoEvents()
         cmdRecord.BackColor = System.Drawing.SystemColors.Control
-        frmcaller.ActionTime((CShort(150)), -3, 0)
+        frmcaller.ActionTime(150, -3, 0)
 		
 	End Sub
 	
@@ -45,7 +43,7 @@ Friend Class frmSelectMacro
 	End Sub
 	
 	Sub locate()
-		Dim x, y, BoxRight, BoxTop, DesktopBottom, DesktopRight, DesktopWidth As Integer
+		Dim x, y, DesktopRight As Integer
         ' NoLocate guards against re-entry, and the timer is stopped so no tick fires while the
         ' panel is moved; both are restored on every exit that passes this point.
         If NoLocate Then Exit Sub
@@ -57,12 +55,10 @@ Friend Class frmSelectMacro
             Exit Sub
         End If
         CurrentMonitor = GetMonitorFromForm(frmcaller, 0)
-        DesktopBottom = Monitors(CurrentMonitor).WorkingArea.Height
         DesktopRight = Monitors(CurrentMonitor).WorkingArea.Right
-        BoxTop = System.Windows.Forms.SystemInformation.CaptionHeight
 		' The panel stays on the side it is already on and flips only when it would leave the
 		' desktop, past the left edge (x < 0) or past the right edge of the caller's monitor.
-		If ((Me.Left) < frmcaller.Left) Then
+		If Me.Left < frmcaller.Left Then
 			x = frmcaller.Left - Me.Width
 			If x < 0 Then
 				x = frmcaller.Left + frmcaller.Width
@@ -89,27 +85,23 @@ Friend Class frmSelectMacro
         tmrAttach.Enabled = True
 	End Sub
 
-    'Sets size of the MDIChildForm to the proper height for the number of macro programs
-    'Locates the MDIChildForm underneath the control box on the MainForm
-    'Finally sets the size of the pbMacro picturebox within the MainForm to show the right hand "button" that
-    'invokes the MDIChildForm select a macro
+    'Sizes the panel to fit the macro names (the list height is capped near half the caller's height),
+    'places it beside frmcaller with the bottom edges lined up, and shows it only when KV_MACRO is set.
     Public Sub setsize()
 
-        Dim FormTopp, FormLeft, FormHeight, FormWidth, DesktopBottom, DesktopRight, MaxLstWidth As Long
+        Dim NewTop, NewLeft, FormHeight, MaxLstWidth As Long
         Dim VertScrollbarWidth, margin As Long
         Dim i As Integer
         Dim ListHeight As Long
         tmrAttach.Enabled = False
-        DesktopBottom = ExDesktopHeight()
-        DesktopRight = ExDesktopWidth()
         margin = 4
         VertScrollbarWidth = System.Windows.Forms.SystemInformation.VerticalScrollBarWidth
         MacroScroll = False
-        cmdRecord.Top = (CInt(margin))
-        cmdDelete.Top = (CInt(margin))
-        cmdRecord.Left = (CInt(VertScrollbarWidth))
-        cmdDelete.Left = (CInt(cmdRecord.Left + cmdRecord.Width + margin))
-        MaxLstWidth = (cmdDelete.Width + cmdRecord.Width + margin)
+        cmdRecord.Top = CInt(margin)
+        cmdDelete.Top = CInt(margin)
+        cmdRecord.Left = CInt(VertScrollbarWidth)
+        cmdDelete.Left = CInt(cmdRecord.Left + cmdRecord.Width + margin)
+        MaxLstWidth = cmdDelete.Width + cmdRecord.Width + margin
         ' The hidden AutoSize label measures each macro name to find the widest one.
         For i = 0 To MacroCount - 1
             lbldummy.Text = MacroList(i).name
@@ -120,8 +112,8 @@ Friend Class frmSelectMacro
         ' The list is capped at half the caller height less margins and the button: Height 600,
         ' margin 4 and button 33 give 300 - 16 - 33 = 251, with a floor of two label heights.
         If ListHeight > frmcaller.Height * 0.5 - (margin * 4) - cmdRecord.Height Then
-            ListHeight = (CLng(frmcaller.Height * 0.5 - (margin * 4) - cmdRecord.Height))
-            If ListHeight < (2 * lbldummy.Height) Then ListHeight = (2 * lbldummy.Height)
+            ListHeight = CLng(frmcaller.Height * 0.5 - (margin * 4) - cmdRecord.Height)
+            If ListHeight < (2 * lbldummy.Height) Then ListHeight = 2 * lbldummy.Height
             MacroScroll = True
         End If
         If (cmdDelete.Left + cmdDelete.Width + VertScrollbarWidth + margin) > MaxLstWidth Then
@@ -129,19 +121,19 @@ Friend Class frmSelectMacro
         End If
         ' Five macros of ItemHeight 16 give 80 + 33 + 12 = 125; a capped list keeps its cap.
         FormHeight = ListHeight + (cmdRecord.Height) + (margin * 3)
-        FormLeft = frmcaller.Left - MaxLstWidth
-        If FormLeft < 0 Then FormLeft = frmcaller.Left + frmcaller.Width
-        FormTopp = frmcaller.Top + frmcaller.Height - FormHeight
-        If (Me.Height <> FormHeight) Or (Me.Width <> MaxLstWidth) Or (Me.Left <> FormLeft) Or (Me.Top <> FormTopp) Then
-            Me.Height = (CInt(FormHeight))
-            Me.Width = (CInt(MaxLstWidth))
-            Me.Left = (CInt(FormLeft))
-            Me.Top = (CInt(FormTopp))
+        NewLeft = frmcaller.Left - MaxLstWidth
+        If NewLeft < 0 Then NewLeft = frmcaller.Left + frmcaller.Width
+        NewTop = frmcaller.Top + frmcaller.Height - FormHeight
+        If (Me.Height <> FormHeight) Or (Me.Width <> MaxLstWidth) Or (Me.Left <> NewLeft) Or (Me.Top <> NewTop) Then
+            Me.Height = CInt(FormHeight)
+            Me.Width = CInt(MaxLstWidth)
+            Me.Left = CInt(NewLeft)
+            Me.Top = CInt(NewTop)
         End If
         ' Clearing the selection lets the next pick raise SelectedIndexChanged even when the same
         ' item is chosen again.
         lstMacro.SelectedIndex = -1
-        NoSelection = -2
+        SelectedMacroIndex = -2
         If KV_MACRO = False Then
             Me.Visible = False
         Else
@@ -155,8 +147,8 @@ Friend Class frmSelectMacro
         ' This skips the event raised when setsize clears the selection to -1.
         If lstMacro.SelectedIndex = -1 Then Exit Sub
         Me.Visible = False
-        NoSelection = CShort(lstMacro.SelectedIndex)
-        frmcaller.ActionTime((CShort(150)), -5, 0)
+        SelectedMacroIndex = CShort(lstMacro.SelectedIndex)
+        frmcaller.ActionTime(150, -5, 0)
 
     End Sub
 
@@ -168,8 +160,8 @@ Friend Class frmSelectMacro
         If NoMacro Then Exit Sub
         If lstMacro.SelectedIndex = -1 Then Exit Sub
         Me.Visible = False
-        NoSelection = CShort(lstMacro.SelectedIndex)
-        frmcaller.ActionTime((CShort(150)), -5, 0)
+        SelectedMacroIndex = CShort(lstMacro.SelectedIndex)
+        frmcaller.ActionTime(150, -5, 0)
 
     End Sub
 
@@ -181,8 +173,8 @@ Friend Class frmSelectMacro
         If NoMacro Then Exit Sub
         If lstMacro.SelectedIndex = -1 Then Exit Sub
         Me.Visible = False
-        NoSelection = CShort(lstMacro.SelectedIndex)
-        frmcaller.ActionTime((CShort(150)), -5, 0)
+        SelectedMacroIndex = CShort(lstMacro.SelectedIndex)
+        frmcaller.ActionTime(150, -5, 0)
 
     End Sub
 

@@ -44,10 +44,9 @@ Module mLLKeyboard
   End Structure
   Public Const F1 As Integer = 112
   Public Const F12 As Integer = 123
-  Public hSwitchMouse As Integer
-  Private Const END_OF_DECLARATIONS As Boolean = True
+  Public hKeyboardHook As Integer
 #Disable Warning CA2101 ' Specify marshaling for P/Invoke string arguments
-  Declare Auto Function SetWindowsHookEx Lib "User32.dll" (ByVal idHook As Integer, ByVal HookProc As KeyboardHookDelegate, ByVal hInstance As IntPtr, ByVal wParam As Integer) As Integer
+  Declare Auto Function SetWindowsHookEx Lib "User32.dll" (ByVal idHook As Integer, ByVal HookProc As KeyboardHookDelegate, ByVal hInstance As IntPtr, ByVal dwThreadId As Integer) As Integer
   Declare Auto Function CallNextHookEx Lib "User32.dll" (ByVal idHook As Integer, ByVal nCode As Integer, ByVal wParam As IntPtr, ByRef lParam As KBDLLHOOKSTRUCT) As Integer
   Declare Auto Function UnhookWindowsHookEx Lib "User32.dll" (ByVal idHook As Integer) As Boolean
   Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Integer) As Short
@@ -61,12 +60,12 @@ Module mLLKeyboard
   <MarshalAs(UnmanagedType.FunctionPtr)>
   Dim keyboardcallback As KeyboardHookDelegate
   Public Function HookKeyboard(hWnd As Integer, hInstance As IntPtr) As Integer
-    'If hSwitchMouse has already been set then don't bother setting it again
-    If hSwitchMouse = 0 Then
+    'If hKeyboardHook has already been set then don't bother setting it again
+    If hKeyboardHook = 0 Then
       'Set the callback to our local method; the installed hook keeps calling this one
       keyboardcallback = AddressOf KeyboardHookProc
-      hSwitchMouse = SetWindowsHookEx(WH_KEYBOARD_LL, keyboardcallback, Nothing, 0)
-      If hSwitchMouse = 0 Then
+      hKeyboardHook = SetWindowsHookEx(WH_KEYBOARD_LL, keyboardcallback, Nothing, 0)
+      If hKeyboardHook = 0 Then
         HookKeyboard = 0
         Exit Function
       End If
@@ -76,9 +75,9 @@ Module mLLKeyboard
 
   Public Function UnHookKeyboard() As Integer
     ' Clearing the handle lets a later HookKeyboard install a new hook.
-    If hSwitchMouse <> 0 Then
-      Call UnhookWindowsHookEx(hSwitchMouse)
-      hSwitchMouse = 0
+    If hKeyboardHook <> 0 Then
+      Call UnhookWindowsHookEx(hKeyboardHook)
+      hKeyboardHook = 0
     End If
     Return 0
   End Function
@@ -88,14 +87,14 @@ Module mLLKeyboard
   <System.Security.Permissions.SecurityPermission(System.Security.Permissions.SecurityAction.LinkDemand, Flags:=System.Security.Permissions.SecurityPermissionFlag.UnmanagedCode)>
   <System.Security.Permissions.PermissionSet(System.Security.Permissions.SecurityAction.Demand, Name:="FullTrust")>
   Public Function KeyboardHookProc(ByVal uCode As Integer, ByVal wParam As Integer, ByRef lParam As KBDLLHOOKSTRUCT) As Integer
-    Dim bctrl, bshift, alt As Boolean
+    Dim bctrl, bshift, bAlt As Boolean
     Dim key As Short
     Dim ret As Integer
     Dim sctrl As Short
     Dim sshift As Short
     ' Negative codes must be handed straight to the next hook without any processing.
     If uCode < 0 Then
-      KeyboardHookProc = CallNextHookEx(hSwitchMouse, uCode, wParam, lParam)
+      KeyboardHookProc = CallNextHookEx(hKeyboardHook, uCode, wParam, lParam)
       Exit Function
     End If
     Select Case uCode
@@ -118,13 +117,13 @@ Module mLLKeyboard
           ' Alt is read from the event's own flags, while Ctrl and Shift come from the current
           ' async key state.
           If (lParam.flags And LLKHF_ALTDOWN) = LLKHF_ALTDOWN Then
-            alt = True
+            bAlt = True
           Else
-            alt = False
+            bAlt = False
           End If
 
           'search for shortcut
-          KBCommand = MatchShortCut(key, bctrl, alt, bshift)
+          KBCommand = MatchShortCut(key, bctrl, bAlt, bshift)
           If KBCommand >= 0 Then
             ' A nonzero return swallows the key. Both the key-down and key-up of a matched
             ' shortcut are swallowed, but the timer starts only on key-down, so the shortcut runs
@@ -137,12 +136,12 @@ Module mLLKeyboard
               frmcaller.tmrKeyHook.Enabled = True
             End If
           Else
-            ret = CallNextHookEx(hSwitchMouse, uCode, wParam, lParam)
+            ret = CallNextHookEx(hKeyboardHook, uCode, wParam, lParam)
           End If
           Return ret
         End If
     End Select
-    KeyboardHookProc = CallNextHookEx(hSwitchMouse, uCode, wParam, lParam)
+    KeyboardHookProc = CallNextHookEx(hKeyboardHook, uCode, wParam, lParam)
   End Function
 
   Private Function MatchShortCut(ByRef key As Short, ByRef bctrl As Boolean, ByRef bAlt As Boolean, ByRef bShift As Boolean) As Short

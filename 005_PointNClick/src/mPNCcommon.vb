@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports Microsoft.Win32
 ''' <summary>
 ''' PointNClick's shared state: its settings in HKCU\software\Point-N-Click (the names and keys
 ''' ConfigPointNClick writes), the macro lists, the RAMB hot spots, the keyboard shortcuts and the
@@ -91,7 +90,7 @@ Module mPNCcommon
     End Structure
     Public MacroList() As Macro
     Public currentclick, recordclick As Macro
-    Public MacroCount, MaxList, MaxClick, IniMacro, playindex, NoSelection, MacroCancel As Short
+    Public MacroCount, MaxList, MaxClick, IniMacro, playindex, SelectedMacroIndex, MacroCancel As Short
     Public cmdkey, cmdCode As Short
 
     ''' <summary>
@@ -101,7 +100,7 @@ Module mPNCcommon
     Public Structure RAMBEntry
         Dim frmHotSpot As HiddenToolWindow
         Dim CArray As System.Windows.Forms.Control
-        Dim CAIndex As Short
+        Dim CtrlType As Short
         Dim RAMBWidth As Short
         Dim RAMBHeight As Short
     End Structure
@@ -151,7 +150,7 @@ Module mPNCcommon
     ''' without its version folder, ending in a separator.
     ''' </summary>
     Public Function GetAppDataPath() As String
-        Dim asd As String = Application.CommonAppDataPath
-        Return asd.Substring(0, asd.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
+        Dim appDataPath As String = Application.CommonAppDataPath
+        Return appDataPath.Substring(0, appDataPath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
     End Function
 End Module
