@@ -10,7 +10,7 @@ Partial Public Class frmPointClick
 	Dim keyscan As Integer
 	Dim berr As Boolean
 	
-	Const MOUSEEVENTF_MIDDLEUP As Integer = &H40s
+	Const MOUSEEVENTF_MIDDLEUP As Integer = &H40
 	
 	Dim cButtonPressed As Control
 	
