@@ -12,9 +12,6 @@ Public Class PointNClickClickTests
     Public Sub New()
         Registry.CurrentUser.DeleteSubKeyTree("software\Point-N-Click", False)
         SetValue("Settings", "BaselineFlags", 3)
-        ' The panel's click sounds are off: a sound still playing when the run ends holds a thread
-        ' that the runner cannot stop as it unloads the tests, and the runner then aborts.
-        SetValue("Settings", "ClickSound", True) : SetValue("Settings", "SelectSound", True)
         StopTimers = False
     End Sub
 
